@@ -49,32 +49,32 @@ Partial Public Class JalmetraStarter
                         ' example, "GRDL001=Name" sets "Name". A GRD line without "=" makes Mid
                         ' start at 0, which throws. The key is always the first 7 characters, so
                         ' only 7-character control names can match.
-                        mGrdForm.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300)) - 1)
+                        mGrdForm.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
                     End If
                     For Each mControlStart As Control In alControl
                         If mControlStart.GetType Is GetType(Label) Then
                             If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300)) - 1)
+                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(Button) Then
                             If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300)) - 1)
+                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(TabPage) Then
                             If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300)) - 1)
+                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(CheckBox) Then
                             If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300)) - 1)
+                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(RadioButton) Then
                             If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300)) - 1)
+                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(GroupBox) Then
                             If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300)) - 1)
+                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
                             End If
 
 
@@ -84,7 +84,7 @@ Partial Public Class JalmetraStarter
                             ' is applied, so that index refers to this list.
                             If mControlStart.Name = Left(iLine(mVar), 7) Then
                                 Dim cmb1 As ComboBox = mControlStart
-                                cmb1.Items.Add(Right(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "=", , ), 300)) - 1))
+                                cmb1.Items.Add(Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1))
                             End If
                         End If
 
@@ -111,43 +111,43 @@ Partial Public Class JalmetraStarter
                     ' (at most 100 characters) off the end. The value after "=" is read from a
                     ' 10-character window, so only 9 characters come through. For example,
                     ' "GRDC001che=True" gives the key "GRDC001che" and the value "True".
-                    If mControlStart.Name & "ena" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 100))) Then
+                    If mControlStart.Name & "ena" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
                         ' Only the exact text "True" enables the control. Any other value disables
                         ' it.
-                        If Right(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10)) - 1) = "True" Then
+                        If Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1) = "True" Then
                             mControlStart.Enabled = True
                         Else
                             mControlStart.Enabled = False
                         End If
                     End If
                     If mControlStart.GetType Is GetType(CheckBox) Then
-                        If mControlStart.Name & "che" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 100))) Then
+                        If mControlStart.Name & "che" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
                             Dim mCheck As CheckBox = mControlStart
                             ' The value is converted implicitly to Boolean, so it must be "True"
                             ' or "False". Other text throws.
-                            mCheck.Checked = Right(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10)) - 1)
+                            mCheck.Checked = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(RadioButton) Then
-                        If mControlStart.Name & "che" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 100))) Then
+                        If mControlStart.Name & "che" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
                             Dim mCheck As RadioButton = mControlStart
-                            mCheck.Checked = Right(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10)) - 1)
+                            mCheck.Checked = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(ComboBox) Then
-                        If mControlStart.Name & "ind" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 100))) Then
+                        If mControlStart.Name & "ind" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
                             Dim mCheck As ComboBox = mControlStart
 
                             ' The index must be inside the item list built from the resource file,
                             ' or setting it throws.
-                            mCheck.SelectedIndex = Right(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10)) - 1)
+                            mCheck.SelectedIndex = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(TextBox) Then
-                        If mControlStart.Name & "txt" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 100))) Then
-                            mControlStart.Text = Right(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10)) - 1)
+                        If mControlStart.Name & "txt" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
+                            mControlStart.Text = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(TabControl) Then
-                        If mControlStart.Name & "ind" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 100))) Then
+                        If mControlStart.Name & "ind" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
                             Dim mCheck As TabControl = mControlStart
-                            mCheck.SelectedIndex = Right(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "=", , ), 10)) - 1)
+                            mCheck.SelectedIndex = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
                         End If
                     End If
 
@@ -260,7 +260,7 @@ Partial Public Class JalmetraStarter
                     ' first "}" is used. For example, "{A}12" becomes 12. What remains must
                     ' convert to Double, or this throws.
                     If oPsGroupProps.Posnum.Contains("}") Then
-                        GroupFound = Right(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}", , ), 100), Len(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}", , ), 100)) - 1)
+                        GroupFound = Right(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100), Len(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100)) - 1)
                     Else
                         GroupFound = CDbl(oPsGroupProps.Posnum)
                     End If
