@@ -44,8 +44,9 @@ Public Module Session
         Dim d As New Drawing
         Dim root = IO.Path.Combine(IO.Path.GetTempPath(), "pst-tests", Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(root)
-        d.Settings.TempPath = root
-        d.Settings.ResourcePath = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src"))
+        ' The CAD gives its folders with backslashes (MONO_IOMAP=all maps them).
+        d.Settings.TempPath = root.Replace("/", "\")
+        d.Settings.ResourcePath = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src")).Replace("/", "\")
         Host.Drawing = d
         Host.DrawingPath = ""
         Host.Messages.Clear()
@@ -64,6 +65,7 @@ Public Module Session
         Dim out As New IO.StringWriter
         OnUi(Sub()
                  Host.Output = out
+                 Host.InputEnded = False
                  Host.Input = New BlockingCollection(Of String)
                  For Each l In lines
                      Host.Input.Add(l)

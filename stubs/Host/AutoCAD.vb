@@ -53,6 +53,7 @@ Namespace Autodesk.AutoCAD.ApplicationServices
 
         Public Shared Sub SetSystemVariable(name As String, value As Object)
             Dim v = FindVariable(name)
+            If v.Type <> "String" AndAlso (CDbl(value) < v.Min OrElse CDbl(value) > v.Max) Then Throw New Runtime.Exception("eInvalidInput: " & name & " = " & CStr(value))
             Select Case v.Type
                 Case "Int16" : v.Value = CShort(value).ToString()
                 Case "Int32" : v.Value = CInt(value).ToString()

@@ -212,6 +212,9 @@ Namespace StandIn
         <XmlAttribute> Public Name As String = ""
         <XmlAttribute> Public Type As String = "Int16"
         <XmlAttribute> Public Value As String = ""
+        ''' <summary>The values the CAD accepts for a number.</summary>
+        <XmlAttribute, ComponentModel.DefaultValue(-32768.0)> Public Min As Double = -32768
+        <XmlAttribute, ComponentModel.DefaultValue(32767.0)> Public Max As Double = 32767
     End Class
 
     ''' <summary>One hole field of a part: its holes share the drill data.</summary>

@@ -78,13 +78,16 @@ Namespace StandIn
             End Try
         End Sub
 
-        ''' <summary>Prints a prompt and waits for the next input line, keeping the windows alive.
-        ''' At the end of the input the answer is empty.</summary>
+        ''' <summary>Prints a prompt and waits for the next input line, keeping the windows alive.</summary>
         Public Function Prompt(text As String) As String
-            Output.Write(text.TrimStart(ChrW(13), ChrW(10)) & ": ")
+            text = text.TrimStart(ChrW(13), ChrW(10))
+            Output.Write(If(text.EndsWith(" "), text, text & " "))
             Dim line As String = Nothing
             Do Until Input.TryTake(line, 20)
                 If Input.IsAddingCompleted Then
+                    ' The first prompt after the end of the input is answered empty; a further
+                    ' one cancels the command, as nobody is left to answer it.
+                    If InputEnded Then Throw New OperationCanceledException("input ended")
                     InputEnded = True
                     Output.WriteLine()
                     Return ""
