@@ -124,7 +124,7 @@ Namespace StandIn
         Public ECSAxisMode As Boolean
         Public DrawName As Boolean
         Public DisplayAs2dSectionMode As Boolean
-        Public Transparency As Integer
+        Public Transparency As Boolean
         Public Modeller As Integer
         Public DisplayModeller As Boolean
         Public DisplayAcis As Boolean

@@ -129,7 +129,9 @@ Namespace StandIn
                 Dim found = f.Controls.Find(name, True)
                 If found.Length = 0 Then Continue For
                 Dim c = found(0)
-                If value Is Nothing Then
+                If Not c.Visible OrElse Not c.Enabled Then
+                    Output.WriteLine(c.Name & " is not visible or not enabled.")
+                ElseIf value Is Nothing Then
                     If TypeOf c Is Button Then CType(c, Button).PerformClick() : Return True
                     If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = True : Return True
                     If TypeOf c Is CheckBox Then CType(c, CheckBox).Checked = Not CType(c, CheckBox).Checked : Return True

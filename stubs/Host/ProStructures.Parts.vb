@@ -238,11 +238,11 @@ Namespace Bentley.ProStructures.Property
                 data.DisplayAs2dSectionMode = value
             End Set
         End Property
-        Public Property Transparency As Integer
+        Public Property Transparency As Boolean
             Get
                 Return data.Transparency
             End Get
-            Set(value As Integer)
+            Set(value As Boolean)
                 data.Transparency = value
             End Set
         End Property
