@@ -708,7 +708,7 @@ Partial Public Class MODH001
 								' The countersunk filter matches any hole with a positive
 								' CounterSunkSecond, even if the hole is also threaded or has a
 								' blind length. MODR001 applies the change to all of them.
-								If MODR001.Checked = True Then
+								If MODR001.Checked = True Or MODR004.Checked = True Then
 									If MODC001.SelectedIndex = 0 Then
 										If MODR005.Checked = True Then
 											ObjektBohrung.ThreadedHole = False
@@ -849,12 +849,9 @@ Partial Public Class MODH001
 									End If
 								End If
 
-								' In the countersunk block MODR004 is grouped with MODR002, so
-								' here the axis-value option compares the diameter with
-								' BoZuDurchmV and BoZuAchseV is not read. This If is separate from
-								' the MODR001 If above. The MODR003 ElseIf below belongs to this
-								' If.
-								If MODR002.Checked = True Or MODR004.Checked = True Then
+								' This If is separate from the MODR001 If above. The MODR003 ElseIf
+								' below belongs to this If.
+								If MODR002.Checked = True Then
 									If ObjektBohrung.Diameter = Durch Then
 										If MODC001.SelectedIndex = 0 Then
 											If MODR005.Checked = True Then
@@ -1140,8 +1137,7 @@ Partial Public Class MODH001
 
 						' Stepped filter: a negative CounterSunkSecond marks a stepped hole. Here
 						' MODR004 is grouped with MODR001 and applies the change to every stepped
-						' hole. In the countersunk block, MODR004 joins the exact-diameter test
-						' instead.
+						' hole.
 						If BoFiStufe.Checked = True Then
 							If ObjektBohrung.CounterSunkSecond < 0.0 Then
 								' Both options apply the change to every stepped hole. No diameter

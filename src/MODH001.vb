@@ -207,10 +207,10 @@ Partial Public Class MODH001
                                 ' MODR001 and the size test are separate If blocks, but a radio
                                 ' group allows only one of them to be checked, so a hole is added
                                 ' at most once here.
-                                If MODR001.Checked = True Then
+                                If MODR001.Checked = True Or MODR004.Checked = True Then
                                     oSelHide.AddObject(objId)
                                 End If
-                                If MODR002.Checked = True Or MODR004.Checked = True Then
+                                If MODR002.Checked = True Then
                                     If oPsDrillBasic.Diameter = dDurchmesser Then
                                         oSelHide.AddObject(objId)
                                     End If
@@ -635,10 +635,10 @@ Partial Public Class MODH001
 
                         If BoFiSenk.Checked = True Then
                             If oPsDrillBasic.CounterSunkSecond > 0 Then
-                                If MODR001.Checked = True Then
+                                If MODR001.Checked = True Or MODR004.Checked = True Then
                                     oPsEditModification.DeleteHoleField(HoleObjecID)
                                 End If
-                                If MODR002.Checked = True Or MODR004.Checked = True Then
+                                If MODR002.Checked = True Then
                                     If oPsDrillBasic.Diameter = dDurchmesser Then
                                         oPsEditModification.DeleteHoleField(HoleObjecID)
                                     End If

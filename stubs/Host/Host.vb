@@ -118,14 +118,14 @@ Namespace StandIn
             Next
         End Sub
 
-        ''' <summary>The user's hand on an open dialog: "NAME" presses the button NAME,
+        ''' <summary>The user's hand on the newest open dialog with the control: "NAME" presses the button NAME,
         ''' "NAME=value" sets the text, check state or selected index of the control NAME.
         ''' Returns False when no open dialog has such a control.</summary>
         Public Function OperateDialog(line As String) As Boolean
             Dim name = line, value As String = Nothing
             Dim eq = line.IndexOf("="c)
             If eq > 0 Then name = line.Substring(0, eq).Trim() : value = line.Substring(eq + 1)
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
                 Dim found = f.Controls.Find(name, True)
                 If found.Length = 0 Then Continue For
                 Dim c = found(0)

@@ -100,15 +100,15 @@ Namespace Bentley.ProStructures.Modification.Edit
             part.HoleFields.Remove(FieldOf(handle))
         End Sub
 
-        ''' <summary>Splits a hole field into one field per hole, each with the same drill data.</summary>
+        ''' <summary>Splits a hole field into one field per hole, each with the same drill data;
+        ''' the new fields come after the part's other fields.</summary>
         Public Sub ExplodeHoleField(handle As Long)
             Dim f = FieldOf(handle)
-            Dim at = part.HoleFields.IndexOf(f)
             For i = 2 To f.Holes
                 Dim one = f.Copy()
                 one.Holes = 1
                 one.Handle = Host.Drawing.NextHandle()
-                part.HoleFields.Insert(at + i - 1, one)
+                part.HoleFields.Add(one)
             Next
             f.Holes = 1
         End Sub

@@ -3,8 +3,8 @@
 Imports StandIn
 
 Namespace Bentley.ProStructures
-    ''' <summary>Which objects a selection may take. The flags name groups of object types;
-    ''' None (0) lets every object through.</summary>
+    ''' <summary>Which objects a selection may take. The flags name groups of object types
+    ''' (SolidModels: every part with a modelled body); None (0) lets every object through.</summary>
     <Flags>
     Public Enum SelectionFilter
         None = 0
@@ -114,7 +114,7 @@ Namespace Bentley.ProStructures
                 {SelectionFilter.Plates, {2, 33, 34}},
                 {SelectionFilter.Bolt, {3}},
                 {SelectionFilter.Weld, {35, 36, 37}},
-                {SelectionFilter.SolidModels, {4, 32}},
+                {SelectionFilter.SolidModels, {0, 1, 2, 4, 6, 7, 8, 9, 10, 11, 26, 27, 28, 29, 32, 33, 34}},
                 {SelectionFilter.SolidPrimitives, {111}},
                 {SelectionFilter.Handrails, {103}},
                 {SelectionFilter.BeamParametric, {100, 102, 105, 106, 107, 110}},
