@@ -36,7 +36,6 @@ Public Class GRDH001
         Dim SelectionAll As New PsSelection
         oPSDispManager.ShowInvisibleParts()
         SelectionAll = Me.SelectionAll
-        oPSDispManager.HideExcludeParts(SelectionAll, False)
 
         PsDrawingProperties.DisplayLock()
         Me.Close()
@@ -108,7 +107,6 @@ Public Class GRDH001
         If GroupCount.Text = GRD_ID.Text Then
             oPSDispManager.ShowInvisibleParts()
             SelectionAllCopy = Me.SelectionAll
-            oPSDispManager.HideExcludeParts(SelectionAllCopy, False)
             PsDrawingProperties.DisplayLock()
             Me.Close()
         Else
@@ -424,6 +422,7 @@ Public Class GRDH001
                     End If
                 Next
             End If
+            GRDB001.Enabled = (GRD_ID.Text >= 2)
         End If
         If GroupCount.Text = GRD_ID.Text Then
             GRDB002.Text = GRDL014.Text
@@ -501,6 +500,7 @@ Public Class GRDH001
                 Next
                 Bentley.ProStructures.Drawing.PsDrawingProperties.DisplayLock()
             End If
+            GRDB001.Enabled = (GRD_ID.Text >= 2)
         End If
         If GroupCount.Text = GRD_ID.Text Then
             GRDB002.Text = GRDL014.Text

@@ -198,7 +198,7 @@ Partial Public Class JalmetraStarter
             Form.SAT_pfad_txt.Text = Form.SAT_Ordnerpfad.Text
         End If
 
-        Form.PreviewSP()
+        Form.SAT_vorschau.Text = Form.PreviewSP()
 
         ' These fields are hidden, but they still hold the values the path is built from.
         Form.SAT_Ordnerpfad.Visible = False

@@ -250,7 +250,7 @@ Partial Public Class JalmetraStarter
             Dim itemp As Long
             For itemp = 0 To mSelection.ObjectCount - 1
                 msp = mSelection.SelectedObject(itemp)
-
+                oPsGroupProps.readFrom(msp)
                 If oPsGroupProps.Posnum <> "" Then
                     mPsdGroups(itemp) = New PsdGroupData
                     mPsdGroups(itemp).mMainPartHandle = msp.ToString
@@ -413,8 +413,8 @@ Partial Public Class JalmetraStarter
         mGrdForm.GroupCount.Text = alGroupSelect
         ' This is set last, after all lists and fields are in place.
         mGrdForm.GRD_check.Text = "1"
-        ' One main part uses the GRDL014 text. Several main parts use the GRDL015 text.
-        If alMainPartID.Count = 1 Then
+        ' A single group to step through uses the GRDL014 text. Several use the GRDL015 text.
+        If alGroupSelect = 1 Then
             mGrdForm.GRDB002.Text = mGrdForm.GRDL014.Text
         Else
             mGrdForm.GRDB002.Text = mGrdForm.GRDL015.Text

@@ -103,9 +103,18 @@ Namespace StandIn
         End Sub
 
         ''' <summary>A message box of the plug-in is shown on the output and pressed (they all
-        ''' have the one OK button).</summary>
+        ''' have the one OK button). A folder browser asks for the folder as a prompt: the next
+        ''' input line is the chosen folder, an empty line cancels.</summary>
         Private Sub watcher_Tick(sender As Object, e As EventArgs) Handles watcher.Tick
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                Dim owner = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+                If owner IsNot Nothing AndAlso TypeOf owner.GetValue(f) Is FolderBrowserDialog AndAlso f.Visible AndAlso f.Tag Is Nothing Then
+                    f.Tag = "shown"
+                    Dim folder = Prompt("Select folder")
+                    CType(owner.GetValue(f), FolderBrowserDialog).SelectedPath = folder
+                    f.DialogResult = If(folder = "", DialogResult.Cancel, DialogResult.OK)
+                    f.Close()
+                End If
                 Dim fld = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 If fld IsNot Nothing AndAlso f.Visible AndAlso f.Tag Is Nothing Then
                     f.Tag = "shown"
@@ -129,13 +138,15 @@ Namespace StandIn
                 Dim found = f.Controls.Find(name, True)
                 If found.Length = 0 Then Continue For
                 Dim c = found(0)
-                If Not c.Visible OrElse Not c.Enabled Then
+                Dim reading = value Is Nothing AndAlso Not TypeOf c Is ButtonBase
+                If Not c.Visible OrElse Not (c.Enabled OrElse reading) Then
                     Output.WriteLine(c.Name & " is not visible or not enabled.")
-                ElseIf value Is Nothing Then
-                    If TypeOf c Is Button Then CType(c, Button).PerformClick() : Return True
-                    If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = True : Return True
-                    If TypeOf c Is CheckBox Then CType(c, CheckBox).Checked = Not CType(c, CheckBox).Checked : Return True
+                ElseIf reading Then
                     Output.WriteLine(c.Name & "=" & c.Text)
+                ElseIf value Is Nothing Then
+                    If TypeOf c Is Button Then CType(c, Button).PerformClick()
+                    If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = True
+                    If TypeOf c Is CheckBox Then CType(c, CheckBox).Checked = Not CType(c, CheckBox).Checked
                 ElseIf TypeOf c Is CheckBox Then
                     CType(c, CheckBox).Checked = CBool(value)
                 ElseIf TypeOf c Is RadioButton Then
