@@ -749,7 +749,7 @@ Partial Public Class MODH001
         If MODC001.SelectedIndex = 0 Then
             MODR005.Enabled = True
             MODR006.Enabled = True
-            MODB006.Text = MODB006.Text
+            MODB006.Text = MODG003.Text
             MODL002.Hide()
             BoErTiefeV.Hide()
             MODL001.Hide()
@@ -757,7 +757,7 @@ Partial Public Class MODH001
         ElseIf MODC001.SelectedIndex = 1 Then
             MODR005.Enabled = True
             MODR006.Enabled = True
-            MODB006.Text = MODB006.Text
+            MODB006.Text = MODG003.Text
             MODL002.Text = MODL014.Text
             MODL002.Show()
             BoErTiefeV.Show()
@@ -767,7 +767,7 @@ Partial Public Class MODH001
         ElseIf MODC001.SelectedIndex = 2 Then
             MODR005.Enabled = True
             MODR006.Enabled = True
-            MODB006.Text = MODB006.Text
+            MODB006.Text = MODG003.Text
             MODL002.Text = MODL014.Text
             MODL002.Show()
             BoErTiefeV.Show()
@@ -777,7 +777,7 @@ Partial Public Class MODH001
         ElseIf MODC001.SelectedIndex = 3 Then
             MODR005.Enabled = True
             MODR006.Enabled = True
-            MODB006.Text = MODB006.Text
+            MODB006.Text = MODG003.Text
             MODL002.Text = MODL014.Text
             MODL002.Show()
             BoErTiefeV.Show()
@@ -788,7 +788,7 @@ Partial Public Class MODH001
         ElseIf MODC001.SelectedIndex = 4 Then
             MODR005.Enabled = True
             MODR006.Enabled = True
-            MODB006.Text = MODB006.Text
+            MODB006.Text = MODG003.Text
             MODL002.Hide()
             BoErTiefeV.Hide()
             MODL001.Hide()
@@ -796,7 +796,7 @@ Partial Public Class MODH001
         ElseIf MODC001.SelectedIndex = 5 Then
             MODR005.Enabled = True
             MODR006.Enabled = True
-            MODB006.Text = MODB006.Text
+            MODB006.Text = MODG003.Text
             MODL002.Text = MODL016.Text
             MODL002.Show()
             BoErTiefeV.Show()

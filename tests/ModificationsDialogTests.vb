@@ -124,4 +124,15 @@ Public Class ModificationsDialogTests
         Assert.Single(d.Objects(0).HoleFields)
     End Sub
 
+    <Fact>
+    Public Sub ReplaceButtonGetsItsCaptionBackAfterExplode()
+        NewDrawing()
+        Type("PST_Modifications_Dialog", "TabControl1=1", "MODC001=7", "MODC001=0")
+        OnUi(Sub()
+                 Dim f = Application.OpenForms("MODH001")
+                 Assert.Equal("Ersetzen", f.Controls.Find("MODB006", True)(0).Text)
+                 f.Close()
+             End Sub)
+    End Sub
+
 End Class
