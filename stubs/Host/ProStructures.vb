@@ -148,13 +148,10 @@ Namespace Bentley.ProStructures.CadSystem
                 Return Host.Drawing.Settings
             End Get
         End Property
-        Public Property ResourcePath As String
+        Public ReadOnly Property ResourcePath As String
             Get
                 Return Host.FullPath(S.ResourcePath)
             End Get
-            Set(value As String)
-                S.ResourcePath = value
-            End Set
         End Property
         Public ReadOnly Property TempPath(Optional withBackslash As Boolean = False) As String
             Get
@@ -398,12 +395,6 @@ Namespace Bentley.ProStructures.Drawing
         Public ReadOnly Property SelectedObject(index As Long) As Long
             Get
                 Return ids(CInt(index))
-            End Get
-        End Property
-
-        Friend ReadOnly Property Items As List(Of Long)
-            Get
-                Return ids
             End Get
         End Property
     End Class
