@@ -36,6 +36,7 @@ Public Class GRDH001
         Dim SelectionAll As New PsSelection
         oPSDispManager.ShowInvisibleParts()
         SelectionAll = Me.SelectionAll
+        oPSDispManager.HideExcludeParts(SelectionAll, False)
 
         PsDrawingProperties.DisplayLock()
         Me.Close()
@@ -107,6 +108,7 @@ Public Class GRDH001
         If GroupCount.Text = GRD_ID.Text Then
             oPSDispManager.ShowInvisibleParts()
             SelectionAllCopy = Me.SelectionAll
+            oPSDispManager.HideExcludeParts(SelectionAllCopy, False)
             PsDrawingProperties.DisplayLock()
             Me.Close()
         Else

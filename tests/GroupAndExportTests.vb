@@ -30,7 +30,7 @@ Public Class GroupAndExportTests
         Assert.Contains("GRD_PosNum=2" & vbLf & "GRD_PosNum=3" & vbLf & "GRD_PosNum=2", out)
         Assert.Equal({13L, 23L}, Visible(d))
         Type("GRDB002", "GRDB002")
-        Assert.Equal(9, Visible(d).Length)
+        Assert.Equal({11L, 12L, 13L, 30L}, Visible(d))
         OnUi(Sub() Assert.Null(Application.OpenForms("GRDH001")))
     End Sub
 
@@ -45,7 +45,7 @@ Public Class GroupAndExportTests
         Assert.Contains("GRD_PosNum=3", out)
         Assert.Contains("GroupCount=3", out)
         Assert.Equal({"G11", "Rahmen", "Rahmen", "G14"}, d.Groups.Select(Function(g) g.Name))
-        Assert.Equal(9, Visible(d).Length)
+        Assert.Equal({11L, 12L, 13L}, Visible(d))
     End Sub
 
     <Fact>
