@@ -237,7 +237,7 @@ Partial Class OBSH001
         Me.lbnStyleName.Location = New System.Drawing.Point(161, 297)
         Me.lbnStyleName.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lbnStyleName.Name = "lbnStyleName"
-        Me.lbnStyleName.Size = New System.Drawing.Size(251, 16)
+        Me.lbnStyleName.Size = New System.Drawing.Size(251, 20)
         Me.lbnStyleName.TabIndex = 8
         Me.lbnStyleName.Text = "styleName"
         '
@@ -266,7 +266,7 @@ Partial Class OBSH001
         Me.Material.Location = New System.Drawing.Point(161, 30)
         Me.Material.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Material.Name = "Material"
-        Me.Material.Size = New System.Drawing.Size(251, 16)
+        Me.Material.Size = New System.Drawing.Size(251, 20)
         Me.Material.TabIndex = 2
         Me.Material.Text = "Material"
         '
@@ -285,7 +285,7 @@ Partial Class OBSH001
         Me.Gruppenstruktur.Location = New System.Drawing.Point(161, 255)
         Me.Gruppenstruktur.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Gruppenstruktur.Name = "Gruppenstruktur"
-        Me.Gruppenstruktur.Size = New System.Drawing.Size(251, 16)
+        Me.Gruppenstruktur.Size = New System.Drawing.Size(251, 20)
         Me.Gruppenstruktur.TabIndex = 2
         Me.Gruppenstruktur.Text = "Gruppenstruktur"
         '
@@ -354,7 +354,7 @@ Partial Class OBSH001
         Me.Objekttype.Location = New System.Drawing.Point(161, 219)
         Me.Objekttype.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Objekttype.Name = "Objekttype"
-        Me.Objekttype.Size = New System.Drawing.Size(251, 16)
+        Me.Objekttype.Size = New System.Drawing.Size(251, 20)
         Me.Objekttype.TabIndex = 2
         Me.Objekttype.Text = "Objekttype"
         '
@@ -393,7 +393,7 @@ Partial Class OBSH001
         Me.Bauteilfamilie.Location = New System.Drawing.Point(161, 141)
         Me.Bauteilfamilie.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Bauteilfamilie.Name = "Bauteilfamilie"
-        Me.Bauteilfamilie.Size = New System.Drawing.Size(251, 16)
+        Me.Bauteilfamilie.Size = New System.Drawing.Size(251, 20)
         Me.Bauteilfamilie.TabIndex = 2
         Me.Bauteilfamilie.Text = "Bauteilfamilie"
         '
@@ -402,7 +402,7 @@ Partial Class OBSH001
         Me.Detailstil.Location = New System.Drawing.Point(161, 180)
         Me.Detailstil.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Detailstil.Name = "Detailstil"
-        Me.Detailstil.Size = New System.Drawing.Size(251, 16)
+        Me.Detailstil.Size = New System.Drawing.Size(251, 20)
         Me.Detailstil.TabIndex = 2
         Me.Detailstil.Text = "Detailstil"
         '
@@ -411,7 +411,7 @@ Partial Class OBSH001
         Me.Bereichsklasse.Location = New System.Drawing.Point(161, 105)
         Me.Bereichsklasse.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Bereichsklasse.Name = "Bereichsklasse"
-        Me.Bereichsklasse.Size = New System.Drawing.Size(251, 16)
+        Me.Bereichsklasse.Size = New System.Drawing.Size(251, 20)
         Me.Bereichsklasse.TabIndex = 2
         Me.Bereichsklasse.Text = "Bereichsklasse"
         '
@@ -420,7 +420,7 @@ Partial Class OBSH001
         Me.Sichtbarkeitsklasse.Location = New System.Drawing.Point(161, 69)
         Me.Sichtbarkeitsklasse.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Sichtbarkeitsklasse.Name = "Sichtbarkeitsklasse"
-        Me.Sichtbarkeitsklasse.Size = New System.Drawing.Size(251, 16)
+        Me.Sichtbarkeitsklasse.Size = New System.Drawing.Size(251, 20)
         Me.Sichtbarkeitsklasse.TabIndex = 2
         Me.Sichtbarkeitsklasse.Text = "Sichtbarkeitsklasse"
         '
@@ -501,7 +501,7 @@ Partial Class OBSH001
         Me.Bauteilname.Location = New System.Drawing.Point(160, 30)
         Me.Bauteilname.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Bauteilname.Name = "Bauteilname"
-        Me.Bauteilname.Size = New System.Drawing.Size(241, 16)
+        Me.Bauteilname.Size = New System.Drawing.Size(241, 20)
         Me.Bauteilname.TabIndex = 2
         Me.Bauteilname.Text = "Bauteilname"
         '
@@ -550,7 +550,7 @@ Partial Class OBSH001
         Me.OrigPostionsnum.Location = New System.Drawing.Point(160, 141)
         Me.OrigPostionsnum.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.OrigPostionsnum.Name = "OrigPostionsnum"
-        Me.OrigPostionsnum.Size = New System.Drawing.Size(241, 16)
+        Me.OrigPostionsnum.Size = New System.Drawing.Size(241, 20)
         Me.OrigPostionsnum.TabIndex = 2
         Me.OrigPostionsnum.Text = "OrigPostionsnum"
         '
@@ -559,7 +559,7 @@ Partial Class OBSH001
         Me.PosNum.Location = New System.Drawing.Point(160, 69)
         Me.PosNum.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.PosNum.Name = "PosNum"
-        Me.PosNum.Size = New System.Drawing.Size(241, 16)
+        Me.PosNum.Size = New System.Drawing.Size(241, 20)
         Me.PosNum.TabIndex = 2
         Me.PosNum.Text = "Positionsnummer"
         '
@@ -608,7 +608,7 @@ Partial Class OBSH001
         Me.Bemerkung1.Location = New System.Drawing.Point(160, 180)
         Me.Bemerkung1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Bemerkung1.Name = "Bemerkung1"
-        Me.Bemerkung1.Size = New System.Drawing.Size(241, 16)
+        Me.Bemerkung1.Size = New System.Drawing.Size(241, 20)
         Me.Bemerkung1.TabIndex = 2
         Me.Bemerkung1.Text = "Bemerkung 1"
         '
@@ -647,7 +647,7 @@ Partial Class OBSH001
         Me.Artikelnum.Location = New System.Drawing.Point(160, 255)
         Me.Artikelnum.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Artikelnum.Name = "Artikelnum"
-        Me.Artikelnum.Size = New System.Drawing.Size(241, 16)
+        Me.Artikelnum.Size = New System.Drawing.Size(241, 20)
         Me.Artikelnum.TabIndex = 2
         Me.Artikelnum.Text = "Artikelnummer"
         '
@@ -676,7 +676,7 @@ Partial Class OBSH001
         Me.Bemerkung2.Location = New System.Drawing.Point(160, 219)
         Me.Bemerkung2.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Bemerkung2.Name = "Bemerkung2"
-        Me.Bemerkung2.Size = New System.Drawing.Size(241, 16)
+        Me.Bemerkung2.Size = New System.Drawing.Size(241, 20)
         Me.Bemerkung2.TabIndex = 2
         Me.Bemerkung2.Text = "Bemerkung 2"
         '
@@ -695,7 +695,7 @@ Partial Class OBSH001
         Me.Versandnummer.Location = New System.Drawing.Point(160, 105)
         Me.Versandnummer.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Versandnummer.Name = "Versandnummer"
-        Me.Versandnummer.Size = New System.Drawing.Size(241, 16)
+        Me.Versandnummer.Size = New System.Drawing.Size(241, 20)
         Me.Versandnummer.TabIndex = 2
         Me.Versandnummer.Text = "Versandnummer"
         '
