@@ -58,14 +58,20 @@ Public Class GRPH001
         Dim mPsdGroups() As JalmetraStarter.PsdGroupData = Gruppen.ToArray()
         Array.Sort(mPsdGroups)
 
-        ' Neu nummerieren; ein Präfix bis "}" bleibt erhalten
+        ' Neu nummerieren; gleicher Nummerntext erhält die gleiche neue Nummer, ein Präfix bis "}"
+        ' bleibt erhalten
         Dim Geaendert As Long = 0
         Dim Nummer As Long = Start - Schritt
+        Dim NeueNummern As New Dictionary(Of String, Long)
         For i As Integer = 0 To UBound(mPsdGroups)
-            If i = 0 OrElse mPsdGroups(i).mGroupPosnum <> mPsdGroups(i - 1).mGroupPosnum Then Nummer = Nummer + Schritt
             Dim h As Long = CLng(mPsdGroups(i).mMainPartHandle)
             oGroupProps.readFrom(h)
-            Dim Neu As String = Mid(oGroupProps.Posnum, 1, InStr(oGroupProps.Posnum, "}")) & Nummer
+            Dim Alt As String = Mid(oGroupProps.Posnum, InStr(oGroupProps.Posnum, "}") + 1)
+            If Not NeueNummern.ContainsKey(Alt) Then
+                Nummer = Nummer + Schritt
+                NeueNummern(Alt) = Nummer
+            End If
+            Dim Neu As String = Mid(oGroupProps.Posnum, 1, InStr(oGroupProps.Posnum, "}")) & NeueNummern(Alt)
             If Neu <> oGroupProps.Posnum Then
                 oGroupProps.Posnum = Neu
                 oGroupProps.writeTo(h)

@@ -56,14 +56,18 @@ Public Class CommandTests
     <Fact>
     Public Sub GroupRepositionNumbersTheSelectedGroupsInOrder()
         Dim d = NewDrawing()
-        Dim a = GroupOf(d, 1, "30", 11)
+        Dim a = GroupOf(d, 1, "30a", 11)
         Dim b = GroupOf(d, 2, "P}10", 12)
-        Dim c = GroupOf(d, 3, "30")
+        Dim c = GroupOf(d, 3, "30a")
         Dim e = GroupOf(d, 4, "5")
         Dim f = GroupOf(d, 5, "")
-        Dim out = Type("PST_GroupReposition", "GRPT001=100", "GRPT002=10", "GRPB001", "1 2 3 5 11")
-        Assert.Equal({"110", "P}100", "110", "5", ""}, {a.Posnum, b.Posnum, c.Posnum, e.Posnum, f.Posnum})
-        Assert.Contains("3 groups renumbered", out)
+        Dim g = GroupOf(d, 6, "30b")
+        Dim out = Type("PST_GroupReposition", "GRPT001=100", "GRPT002=10", "GRPB001", "1 2 3 5 6 11")
+        Assert.Equal({"P}100", "5", ""}, {b.Posnum, e.Posnum, f.Posnum})
+        ' Same number text, same new number; 30a and 30b share a value but not a text.
+        Assert.Equal(a.Posnum, c.Posnum)
+        Assert.Equal({"110", "120"}, {a.Posnum, g.Posnum}.OrderBy(Function(p) p))
+        Assert.Contains("4 groups renumbered", out)
     End Sub
 
     <Fact>
