@@ -114,6 +114,8 @@ Namespace StandIn
                     CType(owner.GetValue(f), FolderBrowserDialog).SelectedPath = folder
                     f.DialogResult = If(folder = "", DialogResult.Cancel, DialogResult.OK)
                     f.Close()
+                    ' Mono shows the same form at the next browse.
+                    f.Tag = Nothing
                 End If
                 Dim fld = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 If fld IsNot Nothing AndAlso f.Visible AndAlso f.Tag Is Nothing Then

@@ -6,10 +6,6 @@ Imports StandIn
 Namespace PlugInBase.PlugInCommon
     Public Enum SectionType
         ANGLE = 0
-        CHANNEL = 1
-        IBEAM = 2
-        TUBE = 3
-        FLAT = 4
     End Enum
 End Namespace
 

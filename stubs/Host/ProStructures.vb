@@ -4,12 +4,12 @@ Imports StandIn
 
 Namespace Bentley.ProStructures
     ''' <summary>Which objects a selection may take. The flags name groups of object types
-    ''' (SolidModels: every part with a modelled body); None (0) lets every object through.</summary>
+    ''' (SolidModels: every part with a modelled body); None (0), AllObjects and All (every
+    ''' object-type flag) let every object through.</summary>
     <Flags>
     Public Enum SelectionFilter
         None = 0
         AllObjects = 1
-        All = 1
         Beams = 2
         Profile = 2
         Plates = 4
@@ -25,8 +25,8 @@ Namespace Bentley.ProStructures
         Assembly = 512
         Pad = 1024
         LayoutLength = 2048
+        All = Beams Or Plates Or Bolt Or Weld Or SolidModels Or SolidPrimitives Or Handrails Or BeamParametric Or Assembly Or Pad Or LayoutLength
         Cnc = Beams Or Plates
-        Standard = Beams Or Plates Or Bolt
         Standard_Parts = Beams Or Plates Or Bolt Or Weld Or SolidModels Or SolidPrimitives
         SelectPartObjects = Standard_Parts
     End Enum
@@ -108,7 +108,7 @@ Namespace Bentley.ProStructures
     Friend Module Types
         ''' <summary>The object types each filter flag stands for.</summary>
         Public Function Matches(filter As SelectionFilter, objectType As Integer) As Boolean
-            If filter = SelectionFilter.None OrElse (filter And SelectionFilter.AllObjects) <> 0 Then Return True
+            If filter = SelectionFilter.None OrElse filter = SelectionFilter.All OrElse (filter And SelectionFilter.AllObjects) <> 0 Then Return True
             Dim groups As New Dictionary(Of SelectionFilter, Integer()) From {
                 {SelectionFilter.Beams, {0, 1, 6, 7, 8, 9, 10, 11, 26, 27, 28, 29}},
                 {SelectionFilter.Plates, {2, 33, 34}},
