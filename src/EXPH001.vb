@@ -871,14 +871,14 @@ Public Class EXPH001
 
                                     ' Takes the text after the first "}" as the number. For
                                     ' "{X}12": InStr gives 3, Mid from there is "}12" (length 3),
-                                    ' 5 - (3 - 1) = 3, and Substring(3) is "12", so 12. CDbl
-                                    ' raises an exception if the rest is not a number.
-                                    mysward = CDbl(myGroupProperties.Posnum.Substring(myGroupProperties.Posnum.Length - (Len(Mid(myGroupProperties.Posnum, InStr(myGroupProperties.Posnum, "}"), 100)) - 1)))
+                                    ' 5 - (3 - 1) = 3, and Substring(3) is "12", so 12. Val reads
+                                    ' the leading digits, so "12a" sorts as 12.
+                                    mysward = Val(myGroupProperties.Posnum.Substring(myGroupProperties.Posnum.Length - (Len(Mid(myGroupProperties.Posnum, InStr(myGroupProperties.Posnum, "}"), 100)) - 1)))
 
                                 Else
 
-                                    ' Without a brace, the whole Posnum must be numeric.
-                                    mysward = CDbl(myGroupProperties.Posnum)
+                                    ' Without a brace, the whole Posnum is read the same way.
+                                    mysward = Val(myGroupProperties.Posnum)
 
                                 End If
 
@@ -1296,10 +1296,10 @@ Public Class EXPH001
                         Next
 
                         'export last group
-                        If Not System.IO.File.Exists(FilePath & "\" & mDWG) Then
+                        If rposnumhelp <> "NumberOne" And Not System.IO.File.Exists(FilePath & "\" & mDWG) Then
 
                             ' The loop leaves the last pending group unwritten, so it is written
-                            ' here.
+                            ' here, if any group was started.
                             MscTL.CreateOneSatFile(mySelection3, FilePath & "\" & mDWG)
                             'Die Datei wird tatsächlich ausgegeben
 
@@ -1591,10 +1591,14 @@ Public Class EXPH001
 
                 Else
 
-                    ' For a drive root, the path is left as it is.
+                    ' A drive root such as "D:\" already ends in a backslash, as in SAT_pfad_Click.
                     If Len(SAT_Ordnerpfad.Text) <> 3 Then
 
                         SAT_pfad_txt.Text = SAT_Ordnerpfad.Text & SAT_slash.Text & SAT_Zeichnungsname.Text
+
+                    Else
+
+                        SAT_pfad_txt.Text = SAT_Ordnerpfad.Text & SAT_Zeichnungsname.Text
 
                     End If
 

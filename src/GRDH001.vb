@@ -396,6 +396,7 @@ Public Class GRDH001
                             oProperty.Visible = False
                             oProperty.writeTo(partID)
                         Next
+                        partID = Me.mSelection.SelectedObject(i)
                     End If
                     ' All groups sharing the displayed position number are shown and recorded in
                     ' GroupsCurrent, so that single mode can hide them again later.

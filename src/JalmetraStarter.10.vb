@@ -149,8 +149,8 @@ Partial Public Class JalmetraStarter
                             CTRL2.SelectedIndex = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
                         End If
                     ElseIf Item.GetType Is GetType(TextBox) Then
-                        If Item.Name & "txt" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
-                            Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 200), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 200)) - 1)
+                        If Item.Name & "txt" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "=")))) Then
+                            Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "=")), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="))) - 1)
                         End If
                     ElseIf Item.GetType Is GetType(TabControl) Then
                         If Item.Name & "ind" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then

@@ -1024,18 +1024,16 @@ Partial Public Class JalmetraStarter
                         End If
                     End If
                 End If
-                If Allarray(i).StartsWith("PLACESORDER") = True Then
-                    If Allarray(i).StartsWith("COMMANDLINE=") = True Then
-                        Dim localWert As Long
-                        localWert = CDbl(Trim(Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Mid(Allarray(i), InStr(Allarray(i), "=", CompareMethod.Binary), 100), Len(Microsoft.VisualBasic.Mid(Allarray(i), InStr(Allarray(i), "=", CompareMethod.Binary), 100)) - 1)))
+                If Allarray(i).StartsWith("COMMANDLINE=") = True Then
+                    Dim localWert As Long
+                    localWert = CDbl(Trim(Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Mid(Allarray(i), InStr(Allarray(i), "=", CompareMethod.Binary), 100), Len(Microsoft.VisualBasic.Mid(Allarray(i), InStr(Allarray(i), "=", CompareMethod.Binary), 100)) - 1)))
 
-                        If localWert = 1 Then
-                            acad_app.ActiveDocument.SendCommand("_Commandline ")
-                            nWert = nWert + 1
-                        ElseIf localWert = 0 Then
-                            acad_app.ActiveDocument.SendCommand("_Commandlinehide ")
-                            nWert = nWert + 1
-                        End If
+                    If localWert = 1 Then
+                        acad_app.ActiveDocument.SendCommand("_Commandline ")
+                        nWert = nWert + 1
+                    ElseIf localWert = 0 Then
+                        acad_app.ActiveDocument.SendCommand("_Commandlinehide ")
+                        nWert = nWert + 1
                     End If
                 End If
                 i = i + 1

@@ -223,10 +223,9 @@ Partial Public Class JalmetraStarter
                         End If
                         'Textboxen aktualiseren:
                     ElseIf x.GetType() Is GetType(TextBox) Then
-                        If x.Name + "txt" = Left(pc(pi), Len(pc(pi)) - Len(Mid(pc(pi), InStr(pc(pi), "="), 100))) Then
-                            ' Only the first 9 characters after "=" reach the text box, so longer
-                            ' saved values come back truncated.
-                            x.Text = Right(Mid(pc(pi), InStr(pc(pi), "="), 10), Len(Mid(pc(pi), InStr(pc(pi), "="), 10)) - 1)
+                        If x.Name + "txt" = Left(pc(pi), Len(pc(pi)) - Len(Mid(pc(pi), InStr(pc(pi), "=")))) Then
+                            ' The whole text after "=" reaches the text box.
+                            x.Text = Right(Mid(pc(pi), InStr(pc(pi), "=")), Len(Mid(pc(pi), InStr(pc(pi), "="))) - 1)
                         End If
 
                     End If

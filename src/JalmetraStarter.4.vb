@@ -166,8 +166,8 @@ Partial Public Class JalmetraStarter
                             combo.SelectedIndex = Right(Mid(RZeile(R), InStr(RZeile(R), "="), 10), Len(Mid(RZeile(R), InStr(RZeile(R), "="), 10)) - 1)
                         End If
                     ElseIf D.GetType Is GetType(TextBox) Then
-                        If D.Name & "txt" = Left(RZeile(R), Len(RZeile(R)) - Len(Mid(RZeile(R), InStr(RZeile(R), "="), 100))) Then
-                            D.Text = Right(Mid(RZeile(R), InStr(RZeile(R), "="), 10), Len(Mid(RZeile(R), InStr(RZeile(R), "="), 10)) - 1)
+                        If D.Name & "txt" = Left(RZeile(R), Len(RZeile(R)) - Len(Mid(RZeile(R), InStr(RZeile(R), "=")))) Then
+                            D.Text = Right(Mid(RZeile(R), InStr(RZeile(R), "=")), Len(Mid(RZeile(R), InStr(RZeile(R), "="))) - 1)
                         End If
                     ElseIf D.GetType Is GetType(TabControl) Then
                         If D.Name & "ind" = Left(RZeile(R), Len(RZeile(R)) - Len(Mid(RZeile(R), InStr(RZeile(R), "="), 100))) Then

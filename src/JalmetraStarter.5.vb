@@ -343,9 +343,9 @@ Partial Public Class JalmetraStarter
                             setCombo.SelectedIndex = Right(Mid(PST(k), InStr(PST(k), "="), 10), Len(Mid(PST(k), InStr(PST(k), "="), 10)) - 1)
                         End If
                     ElseIf objectControl.GetType Is GetType(TextBox) Then
-                        If objectControl.Name & "txt" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="), 100)))) Then
-                            ' Restored text is cut to 9 characters.
-                            objectControl.Text = Right(Mid(PST(k), InStr(PST(k), "="), 10), Len(Mid(PST(k), InStr(PST(k), "="), 10)) - 1)
+                        If objectControl.Name & "txt" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="))))) Then
+                            ' The whole text after "=" is restored.
+                            objectControl.Text = Right(Mid(PST(k), InStr(PST(k), "=")), Len(Mid(PST(k), InStr(PST(k), "="))) - 1)
                         End If
                     ElseIf objectControl.GetType Is GetType(TabControl) Then
                         If objectControl.Name & "ind" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="), 100)))) Then

@@ -86,7 +86,8 @@ Partial Public Class JalmetraStarter
                     ' A settings line is "<control name><suffix>=<value>": "ena" for Enabled,
                     ' "che" for Checked, "ind" for SelectedIndex, "txt" for Text. The key is the
                     ' text before the first "=", which holds only while the part from "=" on is at
-                    ' most 100 characters. Every line is tested against every collected control.
+                    ' most 100 characters, or at any length for "txt". Every line is tested
+                    ' against every collected control.
                     If item.Name & "ena" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then
                         ' Only the exact text "True" enables the control; any other value disables
                         ' it.
@@ -116,10 +117,9 @@ Partial Public Class JalmetraStarter
                             tb.SelectedIndex = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
                         End If
                     ElseIf item.GetType Is GetType(TextBox) Then
-                        If item.Name & "txt" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then
-                            ' Values are read at most 9 characters past "=", so a longer saved
-                            ' text comes back cut to 9 characters.
-                            item.Text = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
+                        If item.Name & "txt" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "=")))) Then
+                            ' The whole text after "=" is restored.
+                            item.Text = Right(Mid(text(ix), InStr(text(ix), "=")), Len(Mid(text(ix), InStr(text(ix), "="))) - 1)
                         End If
                     ElseIf item.GetType Is GetType(TabControl) Then
                         If item.Name & "ind" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then

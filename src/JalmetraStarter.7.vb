@@ -149,6 +149,7 @@ Partial Public Class JalmetraStarter
         Dim StoreNote2 As String = ""
         Dim StoreArticle As String = ""
         Dim StoreSendnum As String = ""
+        Dim StoreMainPart As Long = 0
 
         Dim Done As Long = 0
         Dim ObjTempId As Long
@@ -172,6 +173,7 @@ Partial Public Class JalmetraStarter
                 StoreNote2 = PsGroupProperties.Note2
                 StoreArticle = PsGroupProperties.Article
                 StoreSendnum = PsGroupProperties.Sendnum
+                StoreMainPart = PsObjectGroup.getMainPart
                 PsObjectGroup.DeleteGroupFrom(iAllObjectsSel)
             Else
                 MsgBox(PressText2)
@@ -179,9 +181,11 @@ Partial Public Class JalmetraStarter
             End If
 
             ' The loop exits only after a pick that matches one of the former group's parts. Every
-            ' other pick shows PressText4 and asks again.
+            ' other pick shows PressText4 and asks again. A cancelled pick rebuilds the group around
+            ' its former main part.
             While True
                 ObjTempId = PsObjectSelectionPart.PickObject(vbNewLine & PressText3)
+                If ObjTempId = 0 Then ObjTempId = StoreMainPart
                 If PsSelectionSubParts.ObjectCount > 0 Then
                     For iCnt = 0 To PsSelectionSubParts.ObjectCount - 1
                         iAllObjectsSel = PsSelectionSubParts.SelectedObject(iCnt)

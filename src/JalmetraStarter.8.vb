@@ -109,8 +109,9 @@ Partial Public Class JalmetraStarter
                 For Each mControlStart As Control In alControl
                     ' The key is the text before the first "=", found by cutting the "=value" part
                     ' (at most 100 characters) off the end. The value after "=" is read from a
-                    ' 10-character window, so only 9 characters come through. For example,
-                    ' "GRDC001che=True" gives the key "GRDC001che" and the value "True".
+                    ' 10-character window, so only 9 characters come through; a text box takes
+                    ' the whole line after "=". For example, "GRDC001che=True" gives the key
+                    ' "GRDC001che" and the value "True".
                     If mControlStart.Name & "ena" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
                         ' Only the exact text "True" enables the control. Any other value disables
                         ' it.
@@ -141,8 +142,8 @@ Partial Public Class JalmetraStarter
                             mCheck.SelectedIndex = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(TextBox) Then
-                        If mControlStart.Name & "txt" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
-                            mControlStart.Text = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
+                        If mControlStart.Name & "txt" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "=")))) Then
+                            mControlStart.Text = Right(Mid(mLine(mVar), InStr(mLine(mVar), "=")), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="))) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(TabControl) Then
                         If mControlStart.Name & "ind" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
@@ -257,12 +258,12 @@ Partial Public Class JalmetraStarter
                     oPsGroup.GetGroupFrom(msp)
                     oPsGroupProps.readFrom(msp)
                     ' A position number may carry a prefix ending in "}". Only the text after the
-                    ' first "}" is used. For example, "{A}12" becomes 12. What remains must
-                    ' convert to Double, or this throws.
+                    ' first "}" is used. For example, "{A}12" becomes 12. Val reads the leading
+                    ' digits, so "12a" becomes 12 as well.
                     If oPsGroupProps.Posnum.Contains("}") Then
-                        GroupFound = Right(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100), Len(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100)) - 1)
+                        GroupFound = Val(Right(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100), Len(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100)) - 1))
                     Else
-                        GroupFound = CDbl(oPsGroupProps.Posnum)
+                        GroupFound = Val(oPsGroupProps.Posnum)
                     End If
                     mPsdGroups(itemp).mGroupPosnum = GroupFound
                     PartSelection.AddObject(msp)

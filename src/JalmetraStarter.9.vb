@@ -224,14 +224,15 @@ Partial Public Class JalmetraStarter
                         oTrans_3.GetObject(oPfManager.PartFamilyId(oId), 0, oPartFamilyData)
 
                         If oPartFamilyData Is Nothing Then
-                            ' Leaves the whole command, so the objects after this one in the
-                            ' selection keep their colour.
-                            Exit Sub
+                            ' Only this object keeps its colour; the objects after it in the
+                            ' selection are still coloured.
+                            oTrans_3.Close()
+                            Continue For
                         End If
 
                         oParFamColor = oPartFamilyData.Color
-                        oTrans_3.Close()
                     End If
+                    oTrans_3.Close()
 
                     ' Nothing compared with an Int64 is 0, so a family colour of 0 is written as
                     ' 256 (by layer), just like the case with no family.

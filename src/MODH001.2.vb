@@ -118,8 +118,8 @@ Partial Public Class MODH001
 			End If
 		End If
 
-		' The new diameter is written only on MODR006 paths. The plain-hole target is the only one
-		' that first requires it to be above zero.
+		' The new diameter is written only on MODR006 paths, and only when it is above zero; a blank
+		' box leaves the hole as it was.
 		If BoErDMneuV.Text = "" Then
 			neuDmBox = 0.0
 		Else
@@ -281,7 +281,7 @@ Partial Public Class MODH001
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
 										End If
-									ElseIf MODR006.Checked = True Then
+									ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 										If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = False
 											ObjektBohrung.AxisDistance = 0.0
@@ -310,7 +310,7 @@ Partial Public Class MODH001
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
 										End If
-									ElseIf MODR006.Checked = True Then
+									ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 										If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = False
 											ObjektBohrung.AxisDistance = 0.0
@@ -336,7 +336,7 @@ Partial Public Class MODH001
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
 										End If
-									ElseIf MODR006.Checked = True Then
+									ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 										If neuTiefeBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = False
 											ObjektBohrung.AxisDistance = 0.0
@@ -352,7 +352,7 @@ Partial Public Class MODH001
 									If MODR005.Checked = True Then
 										' Threaded conversion takes no values from the boxes and
 										' has no guard. Only the MODR006 path reads a box, to
-										' write the diameter.
+										' write the diameter, and it needs a diameter above zero.
 										ObjektBohrung.ThreadedHole = True
 										ObjektBohrung.AxisDistance = 0.0
 										ObjektBohrung.CounterSunkLength = 0.0
@@ -360,7 +360,7 @@ Partial Public Class MODH001
 										ObjektBohrung.MaximalLength = 0.0
 										HoleField.DrillBasic = ObjektBohrung
 										oEdit.HoleField(hfHandle) = HoleField
-									ElseIf MODR006.Checked = True Then
+									ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 										ObjektBohrung.ThreadedHole = True
 										ObjektBohrung.AxisDistance = 0.0
 										ObjektBohrung.CounterSunkLength = 0.0
@@ -388,7 +388,7 @@ Partial Public Class MODH001
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
 										End If
-									ElseIf MODR006.Checked = True Then
+									ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 										If neuTiefeBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = False
 											ObjektBohrung.AxisDistance = neuTiefeBox
@@ -444,7 +444,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -467,7 +467,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -490,7 +490,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -511,7 +511,7 @@ Partial Public Class MODH001
 											ObjektBohrung.MaximalLength = 0.0
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = True
 											ObjektBohrung.AxisDistance = 0.0
 											ObjektBohrung.CounterSunkLength = 0.0
@@ -532,7 +532,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = neuTiefeBox
@@ -586,7 +586,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -609,7 +609,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -632,7 +632,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -653,7 +653,7 @@ Partial Public Class MODH001
 											ObjektBohrung.MaximalLength = 0.0
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = True
 											ObjektBohrung.AxisDistance = 0.0
 											ObjektBohrung.CounterSunkLength = 0.0
@@ -674,7 +674,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = neuTiefeBox
@@ -744,7 +744,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -767,7 +767,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -790,7 +790,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -811,7 +811,7 @@ Partial Public Class MODH001
 											ObjektBohrung.MaximalLength = 0.0
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = True
 											ObjektBohrung.AxisDistance = 0.0
 											ObjektBohrung.CounterSunkLength = 0.0
@@ -832,7 +832,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = neuTiefeBox
@@ -885,7 +885,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -908,7 +908,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -931,7 +931,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -952,7 +952,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -973,7 +973,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -1027,7 +1027,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1050,7 +1050,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1073,7 +1073,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1094,7 +1094,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -1115,7 +1115,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -1178,7 +1178,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -1204,7 +1204,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -1227,7 +1227,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -1248,7 +1248,7 @@ Partial Public Class MODH001
 											ObjektBohrung.MaximalLength = 0.0
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = True
 											ObjektBohrung.AxisDistance = 0.0
 											ObjektBohrung.CounterSunkLength = 0.0
@@ -1269,7 +1269,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = neuTiefeBox
@@ -1325,7 +1325,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1348,7 +1348,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1371,7 +1371,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1392,7 +1392,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -1413,7 +1413,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -1465,7 +1465,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1488,7 +1488,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1511,7 +1511,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1532,7 +1532,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -1553,7 +1553,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -1616,7 +1616,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -1639,7 +1639,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -1662,7 +1662,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -1685,7 +1685,7 @@ Partial Public Class MODH001
 											ObjektBohrung.MaximalLength = 0.0
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = True
 											ObjektBohrung.AxisDistance = 0.0
 											ObjektBohrung.CounterSunkLength = 0.0
@@ -1706,7 +1706,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												' A blind hole turned into a slot loses its blind
@@ -1761,7 +1761,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1784,7 +1784,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1807,7 +1807,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1828,7 +1828,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -1849,7 +1849,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -1901,7 +1901,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1924,7 +1924,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1947,7 +1947,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -1968,7 +1968,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -1989,7 +1989,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -2047,7 +2047,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2070,7 +2070,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2097,7 +2097,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2118,7 +2118,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -2139,7 +2139,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -2209,7 +2209,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -2232,7 +2232,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -2255,7 +2255,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -2280,7 +2280,7 @@ Partial Public Class MODH001
 											ObjektBohrung.MaximalLength = 0.0
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = True
 											ObjektBohrung.AxisDistance = 0.0
 											ObjektBohrung.CounterSunkLength = 0.0
@@ -2301,7 +2301,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = neuTiefeBox
@@ -2352,7 +2352,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2375,7 +2375,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2398,7 +2398,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2419,7 +2419,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -2440,7 +2440,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -2491,7 +2491,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2514,7 +2514,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2537,7 +2537,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2558,7 +2558,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -2579,7 +2579,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -2645,7 +2645,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -2668,7 +2668,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -2691,7 +2691,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = 0.0
@@ -2712,7 +2712,7 @@ Partial Public Class MODH001
 											ObjektBohrung.MaximalLength = 0.0
 											HoleField.DrillBasic = ObjektBohrung
 											oEdit.HoleField(hfHandle) = HoleField
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											ObjektBohrung.ThreadedHole = True
 											ObjektBohrung.AxisDistance = 0.0
 											ObjektBohrung.CounterSunkLength = 0.0
@@ -2733,7 +2733,7 @@ Partial Public Class MODH001
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
 											End If
-										ElseIf MODR006.Checked = True Then
+										ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 											If neuTiefeBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = False
 												ObjektBohrung.AxisDistance = neuTiefeBox
@@ -2800,7 +2800,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2823,7 +2823,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2846,7 +2846,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2867,7 +2867,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -2888,7 +2888,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -2953,7 +2953,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2976,7 +2976,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -2999,7 +2999,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -3020,7 +3020,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -3041,7 +3041,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox
@@ -3108,7 +3108,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -3131,7 +3131,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 And neuWinkelBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -3154,7 +3154,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = 0.0
@@ -3175,7 +3175,7 @@ Partial Public Class MODH001
 												ObjektBohrung.MaximalLength = 0.0
 												HoleField.DrillBasic = ObjektBohrung
 												oEdit.HoleField(hfHandle) = HoleField
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												ObjektBohrung.ThreadedHole = True
 												ObjektBohrung.AxisDistance = 0.0
 												ObjektBohrung.CounterSunkLength = 0.0
@@ -3199,7 +3199,7 @@ Partial Public Class MODH001
 													HoleField.DrillBasic = ObjektBohrung
 													oEdit.HoleField(hfHandle) = HoleField
 												End If
-											ElseIf MODR006.Checked = True Then
+											ElseIf MODR006.Checked = True And neuDmBox > 0.0 Then
 												If neuTiefeBox > 0.0 Then
 													ObjektBohrung.ThreadedHole = False
 													ObjektBohrung.AxisDistance = neuTiefeBox

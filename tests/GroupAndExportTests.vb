@@ -23,11 +23,12 @@ Public Class GroupAndExportTests
     <Fact>
     Public Sub GroupDisplayStepsThroughTheGroupsInNumberOrder()
         Dim d = Groups()
+        d.Groups(0).Posnum = "3a"
         Dim out = Type("PST_Groupdisplaytool", "11 12 13 30", "GRD_PosNum", "GRD_PartCount", "GroupCount")
         Assert.Contains("GRD_PosNum=1" & vbLf & "GRD_PartCount=2" & vbLf & "GroupCount=3", out)
         Assert.Equal({12L, 22L}, Visible(d))
         out = Type("GRDB002", "GRD_PosNum", "GRDB002", "GRD_PosNum", "GRDB001", "GRD_PosNum")
-        Assert.Contains("GRD_PosNum=2" & vbLf & "GRD_PosNum=3" & vbLf & "GRD_PosNum=2", out)
+        Assert.Contains("GRD_PosNum=2" & vbLf & "GRD_PosNum=3a" & vbLf & "GRD_PosNum=2", out)
         Assert.Equal({13L, 23L}, Visible(d))
         Type("GRDB002", "GRDB002")
         Assert.Equal({11L, 12L, 13L, 30L}, Visible(d))
@@ -46,6 +47,17 @@ Public Class GroupAndExportTests
         Assert.Contains("GroupCount=3", out)
         Assert.Equal({"G11", "Rahmen", "Rahmen", "G14"}, d.Groups.Select(Function(g) g.Name))
         Assert.Equal({11L, 12L, 13L}, Visible(d))
+    End Sub
+
+    <Fact>
+    Public Sub GroupDisplayBackInSingleModeHidesTheGroupsShownTogether()
+        Dim d = Groups()
+        d.Groups(0).Posnum = "P}1"
+        d.Groups(1).Posnum = "P}1"
+        d.Groups(2).Posnum = "1"
+        Type("PST_Groupdisplaytool", "11 12 13", "GRDB002", "GRDR002", "GRDR001")
+        Assert.Equal({11L, 21L}, Visible(d))
+        Type("GRDB003")
     End Sub
 
     <Fact>
@@ -70,11 +82,12 @@ Public Class GroupAndExportTests
     <Fact>
     Public Sub ExportPerPositionNumberWritesAllGroupsOfANumberIntoOneFile()
         Dim d = Groups()
+        d.Groups(0).Posnum = "3a"
         d.Groups(2).Posnum = "1"
         Dim folder = d.Settings.TempPath & "\out"
         IO.Directory.CreateDirectory(folder)
         Type("PSW_Export_SAT", "SAT_pfad", folder, "EXPR003", "EXPO004=True", "EXPC004=1", "EXPC005=0", "EXPC006=0", "EXPB001", "11 12 13")
-        Assert.Equal({"1.sat", "3.sat"}, IO.Directory.GetFiles(folder).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(f) f))
+        Assert.Equal({"1.sat", "3a.sat"}, IO.Directory.GetFiles(folder).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(f) f))
         Assert.Equal(5, IO.File.ReadAllLines(folder & "\1.sat").Length)
     End Sub
 

@@ -58,11 +58,16 @@ Public Class ModificationsDialogTests
     Public Sub HolesReplaceTurnsPlainHolesIntoCountersunkOnesWithANewDiameter()
         Dim d = NewDrawing()
         Part(d, 1, Hole(11, 18), New HoleFieldData With {.Handle = 12, .Diameter = 18, .MaximalLength = 10})
+        Part(d, 2, Hole(13, 18))
         Type("PST_Modifications_Dialog", "TabControl1=1", "BoFiBohrung", "MODR001", "MODC001=1", "MODR006", "BoErDMneuV=20",
              "BoErTiefeV=3", "BoErWinkelV=90", "MODB006", "1")
         Dim f = d.Objects(0).HoleFields
         Assert.Equal({20.0, 3.0, 90.0}, {f(0).Diameter, f(0).CounterSunkLength, f(0).CounterSunkSecond})
         Assert.Equal({18.0, 10.0, 0.0}, {f(1).Diameter, f(1).MaximalLength, f(1).CounterSunkSecond})
+        ' A blank new diameter leaves the hole as it was.
+        Type("PST_Modifications_Dialog", "TabControl1=1", "BoFiBohrung", "MODR001", "MODC001=4", "MODR006", "BoErDMneuV=", "MODB006", "2")
+        Dim h = d.Objects(1).HoleFields.Single()
+        Assert.Equal({18.0, 0.0}, {h.Diameter, If(h.ThreadedHole, 1.0, 0.0)})
     End Sub
 
     <Fact>

@@ -43,6 +43,11 @@ Public Class PartCommandTests
         Assert.Equal({1L, 2L}, g.SubParts.OrderBy(Function(x) x))
         Assert.Equal({"G", "7", "n1", "n2", "art", "S9"}, {g.Name, g.Posnum, g.Note1, g.Note2, g.Article, g.Sendnum})
         Assert.Equal(2, d.Groups.Count)
+        ' A cancelled second pick rebuilds the group as it was.
+        Type("PSW_Hauptteil_wechseln", "5", "")
+        g = d.GroupOf(5)
+        Assert.Equal({4L, 5L}, {g.MainPart, g.SubParts.Single()})
+        Assert.Equal({"G", "7", "S9"}, {g.Name, g.Posnum, g.Sendnum})
     End Sub
 
     <Fact>
@@ -82,11 +87,13 @@ Public Class PartCommandTests
         Dim d = NewDrawing()
         d.PartFamilies.Add(New PartFamilyData With {.Name = "A", .ColorIndex = 30})
         d.BoltStyles.Add(New BoltStyleData With {.Id = 50, .Name = "S", .ColorIndex = 2})
+        With AddPart(d, 4, 0) : .FamilyClass = 3 : .ColorIndex = 1 : End With
         AddPart(d, 1, 0).FamilyClass = 0
         AddPart(d, 2, 0).ColorIndex = 1
         AddPart(d, 3, 3).BoltStyleId = 50
-        Type("PSW_Farbe_von_Bauteilfamilie", "1 2 3")
-        Assert.Equal({30, 256, 2}, d.Objects.Select(Function(o) o.ColorIndex))
+        Type("PSW_Farbe_von_Bauteilfamilie", "4 1 2 3")
+        ' A family that can't be read leaves its part as it was, and the rest are still coloured.
+        Assert.Equal({1, 30, 256, 2}, d.Objects.Select(Function(o) o.ColorIndex))
     End Sub
 
     Private Shared Function Modifications(o As SteelObject) As String
@@ -148,7 +155,7 @@ Public Class PartCommandTests
         d.SystemVariables.Add(New SystemVariableData With {.Name = "OSMODE", .Value = "0"})
         d.SystemVariables.Add(New SystemVariableData With {.Name = "FILEDIA", .Value = "1", .Max = 1})
         IO.File.WriteAllLines(IO.Path.Combine(d.Settings.TempPath, "PST_MySettings.txt"),
-            {"ANZEIGE_EINSTELLUNGEN=2", "OSMODE=39", "FILEDIA=2", "BACKGROUNDCOLOR=255", "ENABLERETURNFORALL=1", "EXPERTMODE=2", "CHECKDWG=3"})
+            {"ANZEIGE_EINSTELLUNGEN=2", "OSMODE=39", "FILEDIA=2", "BACKGROUNDCOLOR=255", "ENABLERETURNFORALL=1", "EXPERTMODE=2", "CHECKDWG=3", "COMMANDLINE=1"})
         Dim out = Type("PST_EINSTELLUNGEN")
         Assert.Equal({"39", "1"}, d.SystemVariables.Select(Function(v) v.Value))
         Assert.Equal(255, d.ModelBackgroundColor)
@@ -157,7 +164,8 @@ Public Class PartCommandTests
         Assert.Contains("Autocadvariable OSMODE 39", out)
         Assert.Contains("Autocadvariable FILEDIA konnte nicht eingestellt werden", out)
         Assert.Contains("CHECKDWG konnte nicht eingestellt werden", out)
-        Assert.Contains("4 Einstellungen wurden übernommen", out)
+        Assert.Contains("_Commandline ", out)
+        Assert.Contains("5 Einstellungen wurden übernommen", out)
         IO.File.Delete(IO.Path.Combine(d.Settings.TempPath, "PST_MySettings.txt"))
         Type("PSW_Einstellungen")
         Assert.StartsWith("Die Datei -", Host.Messages.Single())

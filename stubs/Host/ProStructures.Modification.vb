@@ -281,8 +281,9 @@ End Namespace
 
 Namespace Bentley.ProStructures.Entity
     ''' <summary>Opens an object of the drawing as the type asked for: a bolt or shape by its
-    ''' handle, a bolt style by its id, a part family by its index. An object of another kind
-    ''' leaves the result empty; an id that names nothing throws.</summary>
+    ''' handle, a bolt style by its id, a part family by its index. An object of another kind,
+    ''' or a part family that isn't there, leaves the result empty; any other id that names
+    ''' nothing throws.</summary>
     Public Class PsTransaction
         Public Sub GetObject(Of T)(id As Long, mode As PsOpenMode, ByRef result As T)
             Dim r As Object = Nothing
@@ -292,8 +293,7 @@ Namespace Bentley.ProStructures.Entity
                 known = s IsNot Nothing
                 If known Then r = New Steel.Bolt.PsBoltStyle With {.Data = s}
             ElseIf GetType(T) Is GetType(Assignment.PsPartFamilyData) Then
-                known = id >= 0 AndAlso id < Host.Drawing.PartFamilies.Count
-                If known Then r = New Assignment.PsPartFamilyData With {.Data = Host.Drawing.PartFamilies(CInt(id))}
+                If id >= 0 AndAlso id < Host.Drawing.PartFamilies.Count Then r = New Assignment.PsPartFamilyData With {.Data = Host.Drawing.PartFamilies(CInt(id))}
             Else
                 Dim o = Host.Drawing.FindObject(id)
                 known = o IsNot Nothing
