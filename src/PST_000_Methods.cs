@@ -447,11 +447,10 @@ namespace ProSteelTools
                     {
                         foreach (Control ctrl in controlsListReAss)
                         {
-                            // Any control listed with "ena" is enabled, whatever value is stored;
-                            // a line alone never disables a control.
+                            // A control listed with "ena" takes the stored enabled state.
                             if (ctrl.Name + "ena" == lineInc.Substring(0, 10))
                             {
-                                ctrl.Enabled = true;
+                                ctrl.Enabled = Convert.ToBoolean(lineInc.Substring(11));
                             }
 
                             if (ctrl.GetType() == typeof(CheckBox))

@@ -15,8 +15,7 @@ namespace ProSteelTools
         #region static methods and properties
 
         /// <summary>
-        /// Holds the add-in instance for MyAddin. Nothing shown assigns it, so MyAddin returns null
-        /// unless another part of the class sets this field.
+        /// Holds the add-in instance for MyAddin; the constructor sets it when the add-in loads.
         /// </summary>
         private static ProSteelTools s_addin = null;
 
@@ -36,6 +35,7 @@ namespace ProSteelTools
         private ProSteelTools(System.IntPtr
         mdlDesc) : base(mdlDesc)
         {
+            s_addin = this;
         }
 
         #endregion
@@ -91,7 +91,7 @@ namespace ProSteelTools
         /// <value>My addin.</value>
         internal static AddIn MyAddin
         {
-            // Returns s_addin as it stands, which may be null.
+            // Returns s_addin, which is null only before the add-in has loaded.
             get { return s_addin; }
         }
 

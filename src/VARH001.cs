@@ -107,7 +107,7 @@ namespace ProSteelTools
 
         /// <summary>
         /// The hidden labels carry the menu texts. This runs on Shown, so it takes whatever texts
-        /// the labels hold by then. Item indices skip the separators: index 3 in menu 1 is Delete.
+        /// the labels hold by then. Item indices count the separators: index 4 in menu 1 is Delete.
         /// </summary>
         private void updateContextMenuesRSSviaLabels()
         {
@@ -115,14 +115,14 @@ namespace ProSteelTools
             contextMenuStrip1.Items[0].Text = VARL001.Text;
             contextMenuStrip1.Items[1].Text = VARL002.Text;
             contextMenuStrip1.Items[2].Text = VARL003.Text;
-            contextMenuStrip1.Items[3].Text = VARL004.Text;
+            contextMenuStrip1.Items[4].Text = VARL004.Text;
 
             //context2
             contextMenuStrip2.Items[0].Text = VARL005.Text;
             contextMenuStrip2.Items[1].Text = VARL006.Text;
             contextMenuStrip2.Items[2].Text = VARL007.Text;
             contextMenuStrip2.Items[3].Text = VARL002.Text;
-            contextMenuStrip2.Items[4].Text = VARL004.Text;
+            contextMenuStrip2.Items[5].Text = VARL004.Text;
 
             //context3
             contextMenuStrip3.Items[0].Text = VARL001.Text;
@@ -132,7 +132,7 @@ namespace ProSteelTools
             contextMenuStrip4.Items[1].Text = VARL006.Text;
             contextMenuStrip4.Items[2].Text = VARL007.Text;
             contextMenuStrip4.Items[3].Text = VARL002.Text;
-            contextMenuStrip4.Items[4].Text = VARL004.Text;
+            contextMenuStrip4.Items[5].Text = VARL004.Text;
         }
 
         private void HideLabelsRss()
@@ -311,7 +311,7 @@ namespace ProSteelTools
             _currentChangeMode = changeMode.c1NewFolder;
 
             //check if a file or a folder is selected
-            if (!folderTrueFileFalse(_currentTreeviewItemPath))
+            if (_currentTreeNode != null && !folderTrueFileFalse(_currentTreeviewItemPath))
             {
                 //if a file is selected, this file is selected for the directory to add the new directory
                 _currentTreeNode = treeView1.SelectedNode.Parent;
@@ -393,9 +393,11 @@ namespace ProSteelTools
 
         private void templateSave()
         {
-            // File.GetAttributes throws if the path is empty or no longer exists, for example when
-            // nothing has been selected yet.
-            if (!folderTrueFileFalse(_currentTreeviewItemPath))
+            // File.GetAttributes throws if the path is empty, so nothing selected yet gets the
+            // message instead.
+            if (_currentTreeNode == null)
+                MessageBox.Show(VARL009.Text);
+            else if (!folderTrueFileFalse(_currentTreeviewItemPath))
             {
                 //overwrite computer setting- choose other ID
                 TemplateOverWrite();               
@@ -486,9 +488,8 @@ namespace ProSteelTools
                 // file is empty.
                 templateContentTemp[0] = firstLineIn;
 
-                // The file is read with the system default encoding, but WriteAllLines writes
-                // UTF-8, so non-ASCII text may change encoding here.
-                File.WriteAllLines(_currentTreeviewItemPath, templateContentTemp);
+                // The file is written back in the system default encoding it was read in.
+                File.WriteAllLines(_currentTreeviewItemPath, templateContentTemp, System.Text.Encoding.Default);
 
                 _templatesList.saveFavourite(indexTemplateIn, favouriteIn);
 
@@ -758,9 +759,8 @@ namespace ProSteelTools
             {
                 if (e.Label.Length > 0) //=> clicket outside of edit box
                 {
-                    // Rejects characters that are invalid in Windows file names. The colon is not
-                    // in this list.
-                    if (e.Label.IndexOfAny(new char[] { '/', '\\', '*', '?', '"', '<', '>', '|' }) == -1)
+                    // Rejects characters that are invalid in file names, the colon among them.
+                    if (e.Label.IndexOfAny(Path.GetInvalidFileNameChars()) == -1)
                     {
                         //change if true- cancel if false
                         if (changeTreeView(e.Label))

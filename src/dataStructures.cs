@@ -446,14 +446,13 @@ namespace ProSteelTools
       //Pfad ersetzen.
       for (int i = 0; i < teTemplates.Count(); i++)
       {
-        // Contains also matches folders whose names merely start with the old path, for example
-        // "Vorlagen" inside "Vorlagen2", and every template below the old folder is rewritten.
-        if (teTemplates[i].getFullPath().ToLower().Contains(directoryPathOldIn.ToLower()))
+        // Every template below the old folder is rewritten; a sibling such as "Vorlagen2" is not
+        // taken for "Vorlagen".
+        if (teTemplates[i].getFullPath().StartsWith(directoryPathOldIn + System.IO.Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase))
         {//neuen Pfad mit geänderten Names zusammensetzen aus Ordner- und Dateinamen
-          // The match is case-insensitive, but the whole stored path is lower-cased before the
-          // replacement, so the rest of the path loses its original casing. Only the new directory
-          // part keeps the casing it was given.
-          string newFilePath = teTemplates[i].getFullPath().ToLower().Replace(directoryPathOldIn.ToLower(), directoryPathNewIn);
+          // The match is case-insensitive; the rest of the stored path keeps its casing, and the
+          // new directory part keeps the casing it was given.
+          string newFilePath = directoryPathNewIn + teTemplates[i].getFullPath().Substring(directoryPathOldIn.Length);
           SaveSingleTemplateDataChangedPath(i, newFilePath);
         }
       }
@@ -464,7 +463,7 @@ namespace ProSteelTools
       //Vorlagen im gelöschten Ordner leeren.
       for (int i = 0; i < teTemplates.Count(); i++)
       {
-        if (teTemplates[i].getFullPath().ToLower().Contains(directoryPathNewIn.ToLower()))
+        if (teTemplates[i].getFullPath().StartsWith(directoryPathNewIn + System.IO.Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase))
         {
           // A cleared slot keeps its array position, so indexes held elsewhere stay valid; an
           // empty path skips the substring step in GetFullName.
