@@ -55,8 +55,9 @@ Public Class GroupAndExportTests
         d.Groups(0).Posnum = "P}1"
         d.Groups(1).Posnum = "P}1"
         d.Groups(2).Posnum = "1"
-        Type("PST_Groupdisplaytool", "11 12 13", "GRDB002", "GRDR002", "GRDR001")
+        Dim out = Type("PST_Groupdisplaytool", "11 12 13", "GRDB002", "GRDR002", "GRDR001", "GRDB001")
         Assert.Equal({11L, 21L}, Visible(d))
+        Assert.Contains("GRDB001 is not visible or not enabled", out)
         Type("GRDB003")
     End Sub
 
