@@ -74,7 +74,6 @@ namespace ProSteelTools
 
             _templatesList = templatesIn;
 
-            PST_000_Methods methodTemp = new PST_000_Methods();
             _mainPath = _templatesList.GetMainPath();
 
             _pstMethods = new PST_000_Methods();
@@ -91,10 +90,8 @@ namespace ProSteelTools
             _currentTreeviewItemPath = string.Empty;
             _currentChangeMode = changeMode.c0NoChange;
 
-            Image _treeviewOnTemplate = Properties.Resources.treeviewFolder;
-            _treeViewImages.Images.Add(_treeviewOnTemplate);
-            Image _treeviewOnTemplateTemplate = Properties.Resources.treeviewTemplate;
-            _treeViewImages.Images.Add(_treeviewOnTemplateTemplate);
+            _treeViewImages.Images.Add(Properties.Resources.treeviewFolder);
+            _treeViewImages.Images.Add(Properties.Resources.treeviewTemplate);
 
             treeView1.ImageList = _treeViewImages;
 
