@@ -820,7 +820,7 @@ namespace ProSteelTools
             templateSave();
         }
 
-        private void TPLH001_FormClosing(object sender, FormClosingEventArgs e)
+        private void VARH001_FormClosing(object sender, FormClosingEventArgs e)
         {
             // Saves this dialog's state first, then loads the chosen template into the calling
             // form, if one was chosen.
@@ -1325,7 +1325,7 @@ namespace ProSteelTools
             this.FormBorderStyle = FormBorderStyle.SizableToolWindow;
             this.Name = "VARH001";
             this.Text = "PST_056_Templates";
-            this.FormClosing += new FormClosingEventHandler(this.TPLH001_FormClosing);
+            this.FormClosing += new FormClosingEventHandler(this.VARH001_FormClosing);
             this.Shown += new EventHandler(this.VARH001_Shown);
             this.panel1.ResumeLayout(false);
             this.panel1.PerformLayout();
