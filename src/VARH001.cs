@@ -455,13 +455,13 @@ namespace ProSteelTools
             // Reads the list index back from a Tag such as "TemplateNoFavourite_ID12", which gives
             // 12. Tags without "_ID" (folders) give -1, which callers pass straight into the
             // template list.
-            string substringTemp = _currentTreeNode.Tag.ToString();
-            if (substringTemp.Contains("_ID"))
+            string nodeTag = _currentTreeNode.Tag.ToString();
+            if (nodeTag.Contains("_ID"))
             {
                 // Takes everything after "_ID" to the end of the Tag. Convert.ToInt32 throws if
                 // that text is not a whole number.
-                string substringTemp2 = substringTemp.Substring(substringTemp.IndexOf("_ID") + 3, substringTemp.Length - substringTemp.IndexOf("_ID") - 3);
-                indexOfTemplate = Convert.ToInt32(substringTemp2);
+                string idText = nodeTag.Substring(nodeTag.IndexOf("_ID") + 3, nodeTag.Length - nodeTag.IndexOf("_ID") - 3);
+                indexOfTemplate = Convert.ToInt32(idText);
             }
             return indexOfTemplate;
         }
