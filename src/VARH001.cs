@@ -620,28 +620,28 @@ namespace ProSteelTools
             {
                 if (Directory.Exists(_newTreeViewItemPath))
                 {
-                    string newTemplateDir = Path.Combine(_newTreeViewItemPath, nameIn + ".tpt");
+                    string newTemplatePath = Path.Combine(_newTreeViewItemPath, nameIn + ".tpt");
 
-                    if (File.Exists(newTemplateDir))
+                    if (File.Exists(newTemplatePath))
                     {
                         MessageBox.Show(VARL013.Text);
                         return false;
                     }
 
                     //add the new template file
-                    _pstMethods.tempOrTemplateWrite(_formFromDialog, newTemplateDir, 0);
+                    _pstMethods.tempOrTemplateWrite(_formFromDialog, newTemplatePath, 0);
 
-                    _templatesList.AddTemplate(nameIn, newTemplateDir);
+                    _templatesList.AddTemplate(nameIn, newTemplatePath);
 
 
-                    _currentTreeNode.Name = newTemplateDir;
+                    _currentTreeNode.Name = newTemplatePath;
                     // The new entry is assumed to be the last one in the list, so its index is
                     // Count - 1. For example, with 5 templates after AddTemplate the Tag ends in
                     // "_ID4". This only holds if AddTemplate appends.
                     _currentTreeNode.Tag = "TemplateNoFavourite" + "_ID" + (_templatesList.GetTemplatesArray().Count() - 1).ToString();
 
                     _currentTreeNode.ImageIndex = 1;
-                    _currentTreeviewItemPath = newTemplateDir;
+                    _currentTreeviewItemPath = newTemplatePath;
 
                     changeIsRight = true;
                 }
