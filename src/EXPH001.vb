@@ -1574,7 +1574,7 @@ Public Class EXPH001
     End Sub
 
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles EXPO003.CheckedChanged
+    Private Sub EXPO003_CheckedChanged(sender As Object, e As EventArgs) Handles EXPO003.CheckedChanged
 
         ' EXPL005 works as a flag: the checkbox changes the path only while that label's text is
         ' 1. The text must be numeric, or CDbl throws.
