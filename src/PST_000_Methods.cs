@@ -319,7 +319,6 @@ namespace ProSteelTools
             string readPath = string.Empty;
             string writeLocPath = string.Empty;
 
-            ArrayList controlsList = new ArrayList();
             ArrayList controlsListReAss = GetAllControls(dialogIn);
 
             double w;
@@ -435,7 +434,6 @@ namespace ProSteelTools
         {
             if (File.Exists(filePath))
             {
-                ArrayList controlsList = new ArrayList();
                 ArrayList controlsListReAss = GetAllControls(dialogIn);
                 string[] lines = null;
 
@@ -530,8 +528,7 @@ namespace ProSteelTools
             {
                 foreach (Control ctrl in container.Controls)
                 {
-                    ArrayList control = GetAllControls(ctrl);
-                    controlList.AddRange(control);
+                    controlList.AddRange(GetAllControls(ctrl));
                 }
             }
             return controlList;
@@ -607,7 +604,6 @@ namespace ProSteelTools
         {
             string propertiesString = string.Empty;
 
-            ArrayList controlsList = new ArrayList();
             ArrayList controlsListReAss = GetAllControls(dialogIn);
 
             if (favouriteIn == 0)
