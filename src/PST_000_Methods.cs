@@ -319,7 +319,7 @@ namespace ProSteelTools
             string readPath = string.Empty;
             string writeLocPath = string.Empty;
 
-            ArrayList controlsListReAss = GetAllControls(dialogIn);
+            ArrayList allControls = GetAllControls(dialogIn);
 
             double w;
             double h;
@@ -354,7 +354,7 @@ namespace ProSteelTools
                             // ComboBox and ListBox lines are appended as items, in file order, so
                             // a key repeated several times fills a list. Other controls get the
                             // value as their Text, and a repeated key there keeps the last value.
-                            foreach (Control ctrl in controlsListReAss)
+                            foreach (Control ctrl in allControls)
                             {
                                 // An exact type comparison is used, so subclasses of ComboBox or
                                 // ListBox fall through to the Text branch.
@@ -434,7 +434,7 @@ namespace ProSteelTools
         {
             if (File.Exists(filePath))
             {
-                ArrayList controlsListReAss = GetAllControls(dialogIn);
+                ArrayList allControls = GetAllControls(dialogIn);
                 string[] lines = null;
 
                 lines = File.ReadAllLines(filePath, System.Text.Encoding.Default);
@@ -443,7 +443,7 @@ namespace ProSteelTools
                 {
                     if (lineInc.Length > 8)
                     {
-                        foreach (Control ctrl in controlsListReAss)
+                        foreach (Control ctrl in allControls)
                         {
                             // A control listed with "ena" takes the stored enabled state.
                             if (ctrl.Name + "ena" == lineInc.Substring(0, 10))
@@ -604,7 +604,7 @@ namespace ProSteelTools
         {
             string propertiesString = string.Empty;
 
-            ArrayList controlsListReAss = GetAllControls(dialogIn);
+            ArrayList allControls = GetAllControls(dialogIn);
 
             if (favouriteIn == 0)
             {
@@ -615,7 +615,7 @@ namespace ProSteelTools
                 propertiesString = "favourite=true" + Environment.NewLine;
             }
 
-            foreach (Control ctrl in controlsListReAss)
+            foreach (Control ctrl in allControls)
             {
 
 
