@@ -187,12 +187,12 @@ namespace ProSteelTools
     //wird beim sortieren verwendet (-x Elementes, 0 gleiches x Element, + x Element)
     public int CompareTo(object objekt)
     {
-      dataGroups compDataPart = (dataGroups)objekt;
+      dataGroups compDataGroup = (dataGroups)objekt;
 
       // Sorts by id descending, but id is never assigned in the shown code and stays 0, so every
       // pair compares equal.
-      if (this.id > compDataPart.id) return -1;
-      if (this.id < compDataPart.id) return 1;
+      if (this.id > compDataGroup.id) return -1;
+      if (this.id < compDataGroup.id) return 1;
       return 0;
     }
 
@@ -458,12 +458,12 @@ namespace ProSteelTools
       }
     }
 
-    public void DeleteDirectory(string directoryPathNewIn)
+    public void DeleteDirectory(string directoryPathIn)
     {
       //Vorlagen im gelöschten Ordner leeren.
       for (int i = 0; i < teTemplates.Count(); i++)
       {
-        if (teTemplates[i].getFullPath().StartsWith(directoryPathNewIn + System.IO.Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase))
+        if (teTemplates[i].getFullPath().StartsWith(directoryPathIn + System.IO.Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase))
         {
           // A cleared slot keeps its array position, so indexes held elsewhere stay valid; an
           // empty path skips the substring step in GetFullName.
