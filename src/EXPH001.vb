@@ -844,7 +844,7 @@ Public Class EXPH001
                         ' empty (upper bound -1), and the loops over it do nothing.
                         Dim selmainparts(CInt(mySelection2.ObjectCount - 1)) As PsdGroupData
                         Dim holesel As New PsSelection
-                        Dim mysward As Double
+                        Dim mygroupposnum As Double
 
 
                         For i As Long = 0 To mySelection2.ObjectCount - 1
@@ -873,16 +873,16 @@ Public Class EXPH001
                                     ' "{X}12": InStr gives 3, Mid from there is "}12" (length 3),
                                     ' 5 - (3 - 1) = 3, and Substring(3) is "12", so 12. Val reads
                                     ' the leading digits, so "12a" sorts as 12.
-                                    mysward = Val(myGroupProperties.Posnum.Substring(myGroupProperties.Posnum.Length - (Len(Mid(myGroupProperties.Posnum, InStr(myGroupProperties.Posnum, "}"), 100)) - 1)))
+                                    mygroupposnum = Val(myGroupProperties.Posnum.Substring(myGroupProperties.Posnum.Length - (Len(Mid(myGroupProperties.Posnum, InStr(myGroupProperties.Posnum, "}"), 100)) - 1)))
 
                                 Else
 
                                     ' Without a brace, the whole Posnum is read the same way.
-                                    mysward = Val(myGroupProperties.Posnum)
+                                    mygroupposnum = Val(myGroupProperties.Posnum)
 
                                 End If
 
-                                selmainparts(i).mGroupPosnum = mysward
+                                selmainparts(i).mGroupPosnum = mygroupposnum
 
                                 holesel.AddObject(MyObjectHandle)
 
