@@ -248,19 +248,19 @@ namespace ProSteelTools
         public PsSelection manualSelection()
         {
             PsSelection selection = new PsSelection();
-            long numberOfObjects1 = 0;
+            long numberOfObjects = 0;
             selection.SetSelectionFilter(SelectionFilter.OnlySteel);
             // The prompt text is read from the resource file, so the file is parsed again on each
             // selection.
-            numberOfObjects1 = selection.SelectObjects(GetPSTResources().Selection);
+            numberOfObjects = selection.SelectObjects(GetPSTResources().Selection);
 
             PsApplication psApp = new PsApplication();
 
-            if (numberOfObjects1 == 0)
+            if (numberOfObjects == 0)
             {
                 if (psApp.GlobalSettings.EnableReturnForAll == true)
                 {
-                    numberOfObjects1 = selection.SelectAllObjects();
+                    numberOfObjects = selection.SelectAllObjects();
 
                 }
                 else
@@ -278,10 +278,10 @@ namespace ProSteelTools
         public PsSelection automaticSelection()
         {
             PsSelection selection = new PsSelection();
-            long numberOfObjects1 = 0;
+            long numberOfObjects = 0;
 
             selection.SetSelectionFilter(SelectionFilter.OnlySteel);
-            numberOfObjects1 = selection.SelectAllObjects();
+            numberOfObjects = selection.SelectAllObjects();
 
 
             return selection;
