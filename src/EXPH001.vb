@@ -2033,7 +2033,7 @@ Public Class EXPH001
             If TypeOf (o) Is PsdGroupData Then
                 other = CType(o, PsdGroupData)
             Else
-                Throw New ArgumentException("o muss vom Typ 'PsdGroupData'sein, ist aber vom Typ '" & TypeName(o).ToString & "'.")
+                Throw New ArgumentException("o muss vom Typ 'PsdGroupData'sein, ist aber vom Typ '" & TypeName(o) & "'.")
             End If
 
             If other.mGroupPosnum = Me.mGroupPosnum Then
