@@ -38,20 +38,16 @@ Partial Public Class JalmetraStarter
         Return (tl)
     End Function
     Public Function PSTResourceFile() As String
-        Dim tl As String
         Dim pp As Bentley.ProStructures.CadSystem.PsApplication
         pp = New Bentley.ProStructures.CadSystem.PsApplication
-        tl = pp.GlobalSettings.ResourcePath
         ' Expects ResourcePath to have no trailing backslash.
-        Return (tl & "\ProSteelTools.rss")
+        Return (pp.GlobalSettings.ResourcePath & "\ProSteelTools.rss")
     End Function
 
     Public Function PSTTempPath() As String
-        Dim tl As String
         Dim pp As Bentley.ProStructures.CadSystem.PsApplication
         pp = New Bentley.ProStructures.CadSystem.PsApplication
-        tl = pp.GlobalSettings.TempPath
-        Return (tl)
+        Return (pp.GlobalSettings.TempPath)
     End Function
 
 
