@@ -190,12 +190,12 @@ Partial Public Class JalmetraStarter
         ''Die die newSettings auslesen aus der tmp textdatei
         Dim settledFor$ = PSTTempPath() & "\PST_Sichtbarkeit.tmp"
         If System.IO.File.Exists(settledFor) Then
-            Dim pi& = 0
-            Dim pc$()
+            Dim sFNum& = 0
+            Dim sLine$()
 
-            pc = System.IO.File.ReadAllLines(settledFor, System.Text.Encoding.Default)
+            sLine = System.IO.File.ReadAllLines(settledFor, System.Text.Encoding.Default)
 
-            Do While Not pi > pc.Length - 1
+            Do While Not sFNum > sLine.Length - 1
 
                 'da elemente weder checkbox noch textbox sein können, egal
                 For Each x As Control In arrayKomponentenDef
@@ -203,8 +203,8 @@ Partial Public Class JalmetraStarter
                     ' name plus "ena". Only the first 9 characters after "=" are read. The match
                     ' is case-sensitive, so only exactly "True" enables the control and any other
                     ' value, including "true", disables it.
-                    If x.Name + "ena" = Left(pc(pi), Len(pc(pi)) - Len(Mid(pc(pi), InStr(pc(pi), "="), 100))) Then
-                        If Right(Mid(pc(pi), InStr(pc(pi), "="), 10), Len(Mid(pc(pi), InStr(pc(pi), "="), 10)) - 1) = "True" Then
+                    If x.Name + "ena" = Left(sLine(sFNum), Len(sLine(sFNum)) - Len(Mid(sLine(sFNum), InStr(sLine(sFNum), "="), 100))) Then
+                        If Right(Mid(sLine(sFNum), InStr(sLine(sFNum), "="), 10), Len(Mid(sLine(sFNum), InStr(sLine(sFNum), "="), 10)) - 1) = "True" Then
                             x.Enabled = True
                         Else
                             x.Enabled = False
@@ -215,42 +215,42 @@ Partial Public Class JalmetraStarter
                     'Checkboxen aktualisieren:
                     If x.GetType() Is GetType(CheckBox) Then
                         Dim chBox As CheckBox = x
-                        If x.Name + "che" = Left(pc(pi), Len(pc(pi)) - Len(Mid(pc(pi), InStr(pc(pi), "="), 100))) Then
+                        If x.Name + "che" = Left(sLine(sFNum), Len(sLine(sFNum)) - Len(Mid(sLine(sFNum), InStr(sLine(sFNum), "="), 100))) Then
                             ' With Option Strict Off the text is converted to Boolean. "True" or
                             ' "False" in any case works, but any other text throws
                             ' InvalidCastException.
-                            chBox.Checked = Right(Mid(pc(pi), InStr(pc(pi), "="), 10), Len(Mid(pc(pi), InStr(pc(pi), "="), 10)) - 1)
+                            chBox.Checked = Right(Mid(sLine(sFNum), InStr(sLine(sFNum), "="), 10), Len(Mid(sLine(sFNum), InStr(sLine(sFNum), "="), 10)) - 1)
                         End If
                         'Textboxen aktualiseren:
                     ElseIf x.GetType() Is GetType(TextBox) Then
-                        If x.Name + "txt" = Left(pc(pi), Len(pc(pi)) - Len(Mid(pc(pi), InStr(pc(pi), "=")))) Then
+                        If x.Name + "txt" = Left(sLine(sFNum), Len(sLine(sFNum)) - Len(Mid(sLine(sFNum), InStr(sLine(sFNum), "=")))) Then
                             ' The whole text after "=" reaches the text box.
-                            x.Text = Right(Mid(pc(pi), InStr(pc(pi), "=")), Len(Mid(pc(pi), InStr(pc(pi), "="))) - 1)
+                            x.Text = Right(Mid(sLine(sFNum), InStr(sLine(sFNum), "=")), Len(Mid(sLine(sFNum), InStr(sLine(sFNum), "="))) - 1)
                         End If
 
                     End If
                 Next x
 
-                pi = pi + 1
+                sFNum = sFNum + 1
             Loop
 
         End If
 
         Dim settledForWndCfg$ = PSTTempPath() & "\PST_Sichtbarkeit_WndCfg.tmp"
 
-        Dim screenWidth&
-        Dim screenHeight&
+        Dim posX&
+        Dim posY&
 
         'fensterposition
-        screenWidth = (Screen.PrimaryScreen.WorkingArea.Width / 2 - winUstr.Width / 2)
-        screenHeight = (Screen.PrimaryScreen.WorkingArea.Height / 2 - winUstr.Height / 2)
+        posX = (Screen.PrimaryScreen.WorkingArea.Width / 2 - winUstr.Width / 2)
+        posY = (Screen.PrimaryScreen.WorkingArea.Height / 2 - winUstr.Height / 2)
 
         Dim rLineWndCfg$()
 
         If System.IO.File.Exists(settledForWndCfg) Then
             rLineWndCfg = System.IO.File.ReadAllLines(settledForWndCfg, System.Text.Encoding.Default)
-            screenWidth = rLineWndCfg(0)
-            screenHeight = rLineWndCfg(1)
+            posX = rLineWndCfg(0)
+            posY = rLineWndCfg(1)
         End If
 
 
@@ -259,8 +259,8 @@ Partial Public Class JalmetraStarter
 
         ' Left and Top are set after Show, so the form's start-position placement on showing does
         ' not replace them.
-        winUstr.Left = screenWidth
-        winUstr.Top = screenHeight
+        winUstr.Left = posX
+        winUstr.Top = posY
 
         winUstr.AutoSize = True
 
