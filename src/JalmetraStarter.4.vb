@@ -171,8 +171,8 @@ Partial Public Class JalmetraStarter
                         End If
                     ElseIf D.GetType Is GetType(TabControl) Then
                         If D.Name & "ind" = Left(RZeile(R), Len(RZeile(R)) - Len(Mid(RZeile(R), InStr(RZeile(R), "="), 100))) Then
-                            Dim combo As TabControl = D
-                            combo.SelectedIndex = Right(Mid(RZeile(R), InStr(RZeile(R), "="), 10), Len(Mid(RZeile(R), InStr(RZeile(R), "="), 10)) - 1)
+                            Dim tabCtrl As TabControl = D
+                            tabCtrl.SelectedIndex = Right(Mid(RZeile(R), InStr(RZeile(R), "="), 10), Len(Mid(RZeile(R), InStr(RZeile(R), "="), 10)) - 1)
                         End If
                     End If
                 Next
@@ -314,7 +314,7 @@ Partial Public Class JalmetraStarter
 
         Dim ObjProp As New PsObjectProperties
 
-        Dim nBhr As New PsEditModification
+        Dim theModification As New PsEditModification
 
         theSelection.SetSelectionFilter(Bentley.ProStructures.SelectionFilter.AllObjects)
         theSelectionReturn = theSelection.SelectObjects(GetPSTResources.Selection)
@@ -337,9 +337,9 @@ Partial Public Class JalmetraStarter
                 ObjProp.readFrom(p_Object_Id)
 
                 ' set the ID of the object that should be edited
-                nBhr.SetObjectId(p_Object_Id)
+                theModification.SetObjectId(p_Object_Id)
                 ' remove all cut planes
-                nBhr.DeleteAllCutPlanes()
+                theModification.DeleteAllCutPlanes()
             Next
 
 
@@ -370,7 +370,7 @@ Partial Public Class JalmetraStarter
 
         Dim ObjProp As New PsObjectProperties
 
-        Dim nBhr As New PsEditModification
+        Dim theModification As New PsEditModification
 
         theSelection.SetSelectionFilter(Bentley.ProStructures.SelectionFilter.AllObjects)
         theSelectionReturn = theSelection.SelectObjects(GetPSTResources.Selection)
@@ -393,9 +393,9 @@ Partial Public Class JalmetraStarter
                 ObjProp.readFrom(p_Object_Id)
 
                 ' set the ID of the object that should be edited
-                nBhr.SetObjectId(p_Object_Id)
+                theModification.SetObjectId(p_Object_Id)
                 ' remove all predefined cuts
-                nBhr.DeleteAllPolycuts()
+                theModification.DeleteAllPolycuts()
             Next
 
 
@@ -426,7 +426,7 @@ Partial Public Class JalmetraStarter
 
         Dim ObjProp As New PsObjectProperties
 
-        Dim nBhr As New PsEditModification
+        Dim theModification As New PsEditModification
 
         theSelection.SetSelectionFilter(Bentley.ProStructures.SelectionFilter.AllObjects)
         theSelectionReturn = theSelection.SelectObjects(GetPSTResources.Selection)
@@ -449,9 +449,9 @@ Partial Public Class JalmetraStarter
                 ObjProp.readFrom(p_Object_Id)
 
                 ' set the ID of the object that should be edited
-                nBhr.SetObjectId(p_Object_Id)
+                theModification.SetObjectId(p_Object_Id)
                 ' remove all outlets created with polylines
-                nBhr.DeleteAllOutlets()
+                theModification.DeleteAllOutlets()
             Next
 
 
