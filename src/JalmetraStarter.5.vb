@@ -261,37 +261,37 @@ Partial Public Class JalmetraStarter
             Dim k As Long = 0
             Dim objectControl As System.Windows.Forms.Control
             Dim expandComboBox As System.Windows.Forms.ComboBox
-            Dim project() = System.IO.File.ReadAllLines(PSTResourceFile(), System.Text.Encoding.Default)
+            Dim resourceLines() = System.IO.File.ReadAllLines(PSTResourceFile(), System.Text.Encoding.Default)
             ' Later lines for the same control overwrite earlier captions.
-            Do Until k > project.Length - 1
-                readLine = project(k)
+            Do Until k > resourceLines.Length - 1
+                readLine = resourceLines(k)
                 If Left(readLine, 3) = "LAY" Then
                     ' Each resource line is "key=value". Only the first 7 characters are compared
                     ' with the control name, so the names must be exactly 7 characters long. Mid
                     ' takes up to 300 characters starting at "=", and Right drops the "=". For
                     ' "LAYH001=Darstellung", InStr returns 8, Mid gives "=Darstellung" and the
                     ' caption becomes "Darstellung". A line starting with LAY must contain "=".
-                    If PSTLayo.Name = Left(readLine, 7) Then PSTLayo.Text = Right(Mid(project(k), InStr(project(k), "="), 300), Len(Mid(project(k), InStr(project(k), "="), 300)) - 1)
+                    If PSTLayo.Name = Left(readLine, 7) Then PSTLayo.Text = Right(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300), Len(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300)) - 1)
                     For Each objectControl In objectList
                         ' "Is GetType" matches the exact type only, so derived control classes are
                         ' skipped.
                         If objectControl.GetType() Is GetType(Label) Then
-                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(project(k), InStr(project(k), "="), 300), Len(Mid(project(k), InStr(project(k), "="), 300)) - 1)
+                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300), Len(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300)) - 1)
                         ElseIf objectControl.GetType() Is GetType(Button) Then
-                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(project(k), InStr(project(k), "="), 300), Len(Mid(project(k), InStr(project(k), "="), 300)) - 1)
+                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300), Len(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300)) - 1)
                         ElseIf objectControl.GetType() Is GetType(TabPage) Then
-                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(project(k), InStr(project(k), "="), 300), Len(Mid(project(k), InStr(project(k), "="), 300)) - 1)
+                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300), Len(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300)) - 1)
                         ElseIf objectControl.GetType() Is GetType(CheckBox) Then
-                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(project(k), InStr(project(k), "="), 300), Len(Mid(project(k), InStr(project(k), "="), 300)) - 1)
+                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300), Len(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300)) - 1)
                         ElseIf objectControl.GetType() Is GetType(RadioButton) Then
-                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(project(k), InStr(project(k), "="), 300), Len(Mid(project(k), InStr(project(k), "="), 300)) - 1)
+                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300), Len(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300)) - 1)
                         ElseIf objectControl.GetType() Is GetType(GroupBox) Then
-                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(project(k), InStr(project(k), "="), 300), Len(Mid(project(k), InStr(project(k), "="), 300)) - 1)
+                            If objectControl.Name = Left(readLine, 7) Then objectControl.Text = Right(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300), Len(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300)) - 1)
                         ElseIf objectControl.GetType() Is GetType(ComboBox) Then
                             ' Every matching line appends one item, and the list is never cleared
                             ' first. So several lines with the same key fill the combo in file
                             ' order, and the indexes restored later refer to that order.
-                            If objectControl.Name = Left(readLine, 7) Then expandComboBox = objectControl : expandComboBox.Items.Add(Right(Mid(project(k), InStr(project(k), "="), 300), Len(Mid(project(k), InStr(project(k), "="), 300)) - 1))
+                            If objectControl.Name = Left(readLine, 7) Then expandComboBox = objectControl : expandComboBox.Items.Add(Right(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300), Len(Mid(resourceLines(k), InStr(resourceLines(k), "="), 300)) - 1))
                         End If
                     Next
                 End If
@@ -306,51 +306,51 @@ Partial Public Class JalmetraStarter
         If System.IO.File.Exists(TextDatei) Then
             Dim k As Long = 0
             Dim objectControl As System.Windows.Forms.Control
-            Dim PST(-1) As String
+            Dim settingLines(-1) As String
             ' Encoding.Default is the system ANSI code page, so the file must be written with the
             ' same encoding.
-            PST = System.IO.File.ReadAllLines(TextDatei, System.Text.Encoding.Default)
-            Do Until k > PST.Length - 1
+            settingLines = System.IO.File.ReadAllLines(TextDatei, System.Text.Encoding.Default)
+            Do Until k > settingLines.Length - 1
                 For Each objectControl In objectList
                     ' The key is the line minus everything from "=" on, taking at most 100
                     ' characters. For "LAYO001ena=True" the key is "LAYO001ena". The suffixes mean
                     ' ena = Enabled, che = Checked, ind = SelectedIndex and txt = Text.
-                    If objectControl.Name & "ena" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="), 100)))) Then
+                    If objectControl.Name & "ena" = Left(settingLines(k), (Len(settingLines(k)) - Len(Mid(settingLines(k), InStr(settingLines(k), "="), 100)))) Then
                         ' Only the exact text "True" enables the control. Any other value disables
                         ' it.
-                        If Right(Mid(PST(k), InStr(PST(k), "="), 10), Len(Mid(PST(k), InStr(PST(k), "="), 10)) - 1) = "True" Then objectControl.Enabled = True Else objectControl.Enabled = False
+                        If Right(Mid(settingLines(k), InStr(settingLines(k), "="), 10), Len(Mid(settingLines(k), InStr(settingLines(k), "="), 10)) - 1) = "True" Then objectControl.Enabled = True Else objectControl.Enabled = False
                     End If
 
                     If objectControl.GetType Is GetType(CheckBox) Then
-                        If objectControl.Name & "che" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="), 100)))) Then
+                        If objectControl.Name & "che" = Left(settingLines(k), (Len(settingLines(k)) - Len(Mid(settingLines(k), InStr(settingLines(k), "="), 100)))) Then
                             Dim setCheck As CheckBox = objectControl
                             ' The value is at most 9 characters, because Mid takes 10 including
                             ' the "=". It is converted implicitly to Boolean, so it must read True
                             ' or False.
-                            setCheck.Checked = Right(Mid(PST(k), InStr(PST(k), "="), 10), Len(Mid(PST(k), InStr(PST(k), "="), 10)) - 1)
+                            setCheck.Checked = Right(Mid(settingLines(k), InStr(settingLines(k), "="), 10), Len(Mid(settingLines(k), InStr(settingLines(k), "="), 10)) - 1)
                         End If
                     ElseIf objectControl.GetType Is GetType(RadioButton) Then
-                        If objectControl.Name & "che" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="), 100)))) Then
+                        If objectControl.Name & "che" = Left(settingLines(k), (Len(settingLines(k)) - Len(Mid(settingLines(k), InStr(settingLines(k), "="), 100)))) Then
                             Dim setCheck As RadioButton = objectControl
-                            setCheck.Checked = Right(Mid(PST(k), InStr(PST(k), "="), 10), Len(Mid(PST(k), InStr(PST(k), "="), 10)) - 1)
+                            setCheck.Checked = Right(Mid(settingLines(k), InStr(settingLines(k), "="), 10), Len(Mid(settingLines(k), InStr(settingLines(k), "="), 10)) - 1)
                         End If
                     ElseIf objectControl.GetType Is GetType(ComboBox) Then
-                        If objectControl.Name & "ind" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="), 100)))) Then
+                        If objectControl.Name & "ind" = Left(settingLines(k), (Len(settingLines(k)) - Len(Mid(settingLines(k), InStr(settingLines(k), "="), 100)))) Then
                             Dim setCombo As ComboBox = objectControl
                             ' The index must lie within the items added from the resource file
                             ' above. This is why captions are loaded before the settings are
                             ' restored.
-                            setCombo.SelectedIndex = Right(Mid(PST(k), InStr(PST(k), "="), 10), Len(Mid(PST(k), InStr(PST(k), "="), 10)) - 1)
+                            setCombo.SelectedIndex = Right(Mid(settingLines(k), InStr(settingLines(k), "="), 10), Len(Mid(settingLines(k), InStr(settingLines(k), "="), 10)) - 1)
                         End If
                     ElseIf objectControl.GetType Is GetType(TextBox) Then
-                        If objectControl.Name & "txt" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="))))) Then
+                        If objectControl.Name & "txt" = Left(settingLines(k), (Len(settingLines(k)) - Len(Mid(settingLines(k), InStr(settingLines(k), "="))))) Then
                             ' The whole text after "=" is restored.
-                            objectControl.Text = Right(Mid(PST(k), InStr(PST(k), "=")), Len(Mid(PST(k), InStr(PST(k), "="))) - 1)
+                            objectControl.Text = Right(Mid(settingLines(k), InStr(settingLines(k), "=")), Len(Mid(settingLines(k), InStr(settingLines(k), "="))) - 1)
                         End If
                     ElseIf objectControl.GetType Is GetType(TabControl) Then
-                        If objectControl.Name & "ind" = Left(PST(k), (Len(PST(k)) - Len(Mid(PST(k), InStr(PST(k), "="), 100)))) Then
-                            Dim setCombo As TabControl = objectControl
-                            setCombo.SelectedIndex = Right(Mid(PST(k), InStr(PST(k), "="), 10), Len(Mid(PST(k), InStr(PST(k), "="), 10)) - 1)
+                        If objectControl.Name & "ind" = Left(settingLines(k), (Len(settingLines(k)) - Len(Mid(settingLines(k), InStr(settingLines(k), "="), 100)))) Then
+                            Dim setTab As TabControl = objectControl
+                            setTab.SelectedIndex = Right(Mid(settingLines(k), InStr(settingLines(k), "="), 10), Len(Mid(settingLines(k), InStr(settingLines(k), "="), 10)) - 1)
                         End If
                     End If
                 Next
