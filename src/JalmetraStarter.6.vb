@@ -30,20 +30,20 @@ Partial Public Class JalmetraStarter
             End If
         End If
         Dim OBSH001 As New OBSH001()
-        Dim csk As New ArrayList
+        Dim controlList As New ArrayList
         ' Captions and saved settings reach only controls in these four containers. A control
         ' nested any deeper, for example inside a GroupBox, is not touched.
         For Each item As Control In OBSH001.Controls
-            csk.Add(item)
+            controlList.Add(item)
         Next
         For Each item As Control In OBSH001.TabControl1.Controls
-            csk.Add(item)
+            controlList.Add(item)
         Next
         For Each item As Control In OBSH001.OBST001.Controls
-            csk.Add(item)
+            controlList.Add(item)
         Next
         For Each item As Control In OBSH001.OBST002.Controls
-            csk.Add(item)
+            controlList.Add(item)
         Next
         If IO.File.Exists(PSTResourceFile()) Then
             Dim ix As Long = 0
@@ -56,7 +56,7 @@ Partial Public Class JalmetraStarter
                     ' control name, and the value is everything after the first "=", up to 299
                     ' characters. A line without "=" makes Mid receive start 0, which throws.
                     If OBSH001.Name = Left(text(ix), 7) Then OBSH001.Text = Right(Mid(text(ix), InStr(text(ix), "="), 300), Len(Mid(text(ix), InStr(text(ix), "="), 300)) - 1)
-                    For Each item As Control In csk
+                    For Each item As Control In controlList
                         ' The GetType Is comparison matches exact types only, so a control of a
                         ' derived class gets no caption.
                         If item.GetType Is GetType(Label) Then
@@ -82,7 +82,7 @@ Partial Public Class JalmetraStarter
             Dim ix As Long = 0
             Dim text() As String = IO.File.ReadAllLines(strFile, System.Text.Encoding.Default)
             Do Until ix > text.Length - 1
-                For Each item As Control In csk
+                For Each item As Control In controlList
                     ' A settings line is "<control name><suffix>=<value>": "ena" for Enabled,
                     ' "che" for Checked, "ind" for SelectedIndex, "txt" for Text. The key is the
                     ' text before the first "=", which holds only while the part from "=" on is at
@@ -99,22 +99,22 @@ Partial Public Class JalmetraStarter
                     End If
                     If item.GetType Is GetType(CheckBox) Then
                         If item.Name & "che" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then
-                            Dim tb As CheckBox = item
+                            Dim chk As CheckBox = item
                             ' The value converts implicitly to Boolean, so it must read "True" or
                             ' "False"; other text raises an InvalidCastException.
-                            tb.Checked = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
+                            chk.Checked = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
                         End If
                     ElseIf item.GetType Is GetType(RadioButton) Then
                         If item.Name & "che" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then
-                            Dim tb As RadioButton = item
-                            tb.Checked = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
+                            Dim chk As RadioButton = item
+                            chk.Checked = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
                         End If
                     ElseIf item.GetType Is GetType(ComboBox) Then
                         If item.Name & "ind" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then
-                            Dim tb As ComboBox = item
+                            Dim combo As ComboBox = item
                             ' The stored index must be a number inside the list's range, otherwise
                             ' the assignment throws.
-                            tb.SelectedIndex = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
+                            combo.SelectedIndex = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
                         End If
                     ElseIf item.GetType Is GetType(TextBox) Then
                         If item.Name & "txt" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "=")))) Then
@@ -123,8 +123,8 @@ Partial Public Class JalmetraStarter
                         End If
                     ElseIf item.GetType Is GetType(TabControl) Then
                         If item.Name & "ind" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then
-                            Dim tb As TabControl = item
-                            tb.SelectedIndex = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
+                            Dim tabCtrl As TabControl = item
+                            tabCtrl.SelectedIndex = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
                         End If
                     End If
                 Next
@@ -142,13 +142,13 @@ Partial Public Class JalmetraStarter
             y = loadText(1)
         End If
 
-        Dim ID As Bentley.ProStructures.Drawing.PsSelection
-        ID = New Bentley.ProStructures.Drawing.PsSelection
+        Dim psSel As Bentley.ProStructures.Drawing.PsSelection
+        psSel = New Bentley.ProStructures.Drawing.PsSelection
         Dim PropertiesOB As New Bentley.ProStructures.Property.PsObjectProperties
 
         ' PickObject returns 0 when no ProStructures object was picked; that case skips the whole
         ' form and only shows the NoPSObject message.
-        Dim lngID As Long = ID.PickObject(GetPSTResources().SelectPart)
+        Dim lngID As Long = psSel.PickObject(GetPSTResources().SelectPart)
         If lngID <> 0 Then
 
             PropertiesOB.readFrom(lngID)
@@ -211,8 +211,8 @@ Partial Public Class JalmetraStarter
             If sc < 0 Then
                 OBSH001.Sichtbarkeitsklasse.Text = "-"
             Else
-                Dim com As New PsDisplayClassManager
-                Dim Value As String = com.ClassName(sc)
+                Dim dcm As New PsDisplayClassManager
+                Dim Value As String = dcm.ClassName(sc)
                 OBSH001.Sichtbarkeitsklasse.Text = Value
                 OBSH001.SichtbarkeitsklasseID.Text = PropertiesOB.DisplayClass
             End If
