@@ -18,7 +18,7 @@ Public Class SALH001
         ' Settings are written before any drawing change, so they are kept even if a later step
         ' fails. Each line is the control name, a tag and a value, e.g. "SALO001ena=True" and then
         ' "SALO001che=True".
-        Dim MatLstDTmpFile As String = PSTempPath() + "\PST_Sichtbarkeit.tmp"
+        Dim TempFile As String = PSTempPath() + "\PST_Sichtbarkeit.tmp"
         Dim myList As New ArrayList
         ' Me.Controls holds the group boxes but not their check boxes, so each group's children
         ' are added separately. Controls nested deeper are not recorded.
@@ -61,15 +61,15 @@ Public Class SALH001
                 Text = Text & cCon.Name & "ind=" & CStr(cCon.SelectedIndex) & vbNewLine
             End If
         Next
-        System.IO.File.WriteAllText(MatLstDTmpFile, Text)
+        System.IO.File.WriteAllText(TempFile, Text)
 
         ' Fensterposition speichern
 
         Dim TextX As String = ""
-        Dim MatLstDTmpFileCfg As String = PSTempPath() + "\PST_Sichtbarkeit_WndCfg.tmp"
+        Dim WndCfgFile As String = PSTempPath() + "\PST_Sichtbarkeit_WndCfg.tmp"
         ' Two lines: left, then top.
         TextX = Me.Left & vbNewLine & Me.Top
-        System.IO.File.WriteAllText(MatLstDTmpFileCfg, TextX)
+        System.IO.File.WriteAllText(WndCfgFile, TextX)
 
 
         ' **************************************************
@@ -101,12 +101,12 @@ Public Class SALH001
         ' below use it whatever is checked.
         Dim newDisplayClass As New Bentley.ProStructures.Assignment.PsDisplayClassManager
 
-        Dim nac1 As Long
+        Dim ndc As Long
 
         If SALO002.Checked = True Then
-            nac1 = newDisplayClass.Count
-            If nac1 > 0 Then
-                For i = 0 To nac1 - 1
+            ndc = newDisplayClass.Count
+            If ndc > 0 Then
+                For i = 0 To ndc - 1
                     newDisplayClass.ShowList(i)
                 Next
             End If
