@@ -9,7 +9,7 @@ Public Class test
     ''' <summary>
     ''' Fills the lists once on load; CBprofilklasse stays empty here.
     ''' </summary>
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub test_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call ListsFunctions.DisplayMaterialList(CBmaterial, 0)
         Call ListsFunctions.DisplayDisplayClassList(CBdarstellungsklasse, -1)
         ' Lists angle sizes only, independent of the type and class selections.
