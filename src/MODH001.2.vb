@@ -38,19 +38,13 @@ Partial Public Class MODH001
 		Dim oEdit As New Modification.Edit.PsEditModification
 		Dim oClass As New Assignment.PsDisplayClassManager
 		Dim Selection1 As New PsSelection
-		Dim DmBox As Double
 		Dim Durch As Double
-		Dim BereichBisBox As Double
-		Dim BereichVonBox As Double
 		Dim MinBox As Double
 		Dim MaxBox As Double
 		Dim ObjekRegionBox As Double
-		Dim Region As Integer
 		Dim neuDmBox As Double
 		Dim neuTiefeBox As Double
 		Dim neuWinkelBox As Double
-		Dim tolMin As Double
-		Dim tolMax As Double
 
 
 		' Every numeric box follows this rule: an empty or non-numeric entry becomes 0.0. All
