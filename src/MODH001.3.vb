@@ -23,7 +23,7 @@ Partial Public Class MODH001
     ''' Hide action. Collects the parts that match the chosen edge type and filter and passes them
     ''' to HideExcludeParts in one call after the loop.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles MODB008.Click
+    Private Sub FasenSuchen_Click(sender As Object, e As EventArgs) Handles MODB008.Click
         WriteTemp()
         Dim ed As Editor = Application.DocumentManager.MdiActiveDocument.Editor
         Dim acDoc As Document = Application.DocumentManager.MdiActiveDocument
@@ -161,7 +161,7 @@ Partial Public Class MODH001
         Me.Close()
     End Sub
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles MODB011.Click
+    Private Sub FasenAbbrechen_Click(sender As Object, e As EventArgs) Handles MODB011.Click
         Me.Close()
     End Sub
 
@@ -213,7 +213,7 @@ Partial Public Class MODH001
     ''' Delete action. Removes matching facets from each selected part. Selection and filter parsing
     ''' work as in the hide action.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles MODB009.Click
+    Private Sub FasenEntfernen_Click(sender As Object, e As EventArgs) Handles MODB009.Click
         WriteTemp()
         Dim ed As Editor = Application.DocumentManager.MdiActiveDocument.Editor
         Dim acDoc As Document = Application.DocumentManager.MdiActiveDocument
@@ -331,7 +331,7 @@ Partial Public Class MODH001
     ''' Replace action. Rewrites matching facets in place to the type chosen in MODC002, keeping or
     ''' replacing their sizes.
     ''' </summary>
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles MODB010.Click
+    Private Sub FasenErsetzen_Click(sender As Object, e As EventArgs) Handles MODB010.Click
         WriteTemp()
         Dim ed As Editor = Application.DocumentManager.MdiActiveDocument.Editor
         Dim acDoc As Document = Application.DocumentManager.MdiActiveDocument
