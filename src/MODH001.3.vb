@@ -32,10 +32,10 @@ Partial Public Class MODH001
         Dim lObjectId As Long
         Dim sel As New Bentley.ProStructures.Drawing.PsSelection
         Dim leSel As Long
-        Dim PartsCount As Integer
+        Dim PartIndex As Integer
         Dim objProps As New Bentley.ProStructures.Property.PsObjectProperties
         Dim objEdit As New Bentley.ProStructures.Modification.Edit.PsEditModification
-        Dim elsel As New Bentley.ProStructures.Assignment.PsDisplayClassManager
+        Dim displayClassManager As New Bentley.ProStructures.Assignment.PsDisplayClassManager
         Dim hidesel As New Bentley.ProStructures.Drawing.PsSelection
         Dim Kate1Filter As Double
         Dim Kate2Filter As Double
@@ -81,8 +81,8 @@ Partial Public Class MODH001
         If leSel > 0 Then
             ' Iterates sel.ObjectCount, not leSel, so the count the selection object reports is
             ' what is processed.
-            For PartsCount = 0 To sel.ObjectCount - 1
-                lObjectId = sel.SelectedObject(PartsCount)
+            For PartIndex = 0 To sel.ObjectCount - 1
+                lObjectId = sel.SelectedObject(PartIndex)
                 objProps.ReadFrom(lObjectId)
                 ' One edit object is reused for every part. SetObjectId points it at the current
                 ' part before any facet is read.
@@ -155,7 +155,7 @@ Partial Public Class MODH001
                 End If
             Next
             ' Runs even when no part matched, with an empty selection.
-            elsel.HideExcludeParts(hidesel, 0)
+            displayClassManager.HideExcludeParts(hidesel, 0)
         End If
 
         Me.Close()
@@ -221,7 +221,7 @@ Partial Public Class MODH001
         Dim lObjectId As Long
         Dim sel As New Bentley.ProStructures.Drawing.PsSelection
         Dim leSel As Long
-        Dim PartsCount As Integer
+        Dim PartIndex As Integer
         Dim objProps As New Bentley.ProStructures.Property.PsObjectProperties
         Dim objEdit As New Bentley.ProStructures.Modification.Edit.PsEditModification
         Dim Kate1Filter As Double
@@ -256,8 +256,8 @@ Partial Public Class MODH001
             End If
         End If
         If leSel > 0 Then
-            For PartsCount = 0 To sel.ObjectCount - 1
-                lObjectId = sel.SelectedObject(PartsCount)
+            For PartIndex = 0 To sel.ObjectCount - 1
+                lObjectId = sel.SelectedObject(PartIndex)
                 objProps.ReadFrom(lObjectId)
                 objEdit.SetObjectId(lObjectId)
                 If objEdit.FacetCount > 0 Then
@@ -339,7 +339,7 @@ Partial Public Class MODH001
         Dim lObjectId As Long
         Dim sel As New Bentley.ProStructures.Drawing.PsSelection
         Dim leSel As Long
-        Dim PartsCount As Integer
+        Dim PartIndex As Integer
         Dim objProps As New Bentley.ProStructures.Property.PsObjectProperties
         Dim objEdit As New Bentley.ProStructures.Modification.Edit.PsEditModification
         Dim Kate1Filter As Double
@@ -397,8 +397,8 @@ Partial Public Class MODH001
             End If
         End If
         If leSel > 0 Then
-            For PartsCount = 0 To sel.ObjectCount - 1
-                lObjectId = sel.SelectedObject(PartsCount)
+            For PartIndex = 0 To sel.ObjectCount - 1
+                lObjectId = sel.SelectedObject(PartIndex)
                 objProps.ReadFrom(lObjectId)
                 objEdit.SetObjectId(lObjectId)
                 If objEdit.FacetCount > 0 Then
