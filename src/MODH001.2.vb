@@ -29,9 +29,9 @@ Partial Public Class MODH001
 
 		Dim ACADEditor As Editor = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor
 		Dim ACADDoc As Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
-		Dim Selection As Long
+		Dim ObjektAnzahl As Long
 		Dim Auswahl As New PsSelection
-		Dim ItemPosNr As Long
+		Dim ObjektId As Long
 		Dim Index As Integer
 
 		Dim oProperties As New PsObjectProperties
@@ -41,7 +41,7 @@ Partial Public Class MODH001
 		Dim Durch As Double
 		Dim MinBox As Double
 		Dim MaxBox As Double
-		Dim ObjekRegionBox As Double
+		Dim AchseBox As Double
 		Dim neuDmBox As Double
 		Dim neuTiefeBox As Double
 		Dim neuWinkelBox As Double
@@ -103,12 +103,12 @@ Partial Public Class MODH001
 		' BoZuAchseV is read only by the blind and slotted filters under MODR004. There, the 0.0
 		' that an empty box gives never matches.
 		If BoZuAchseV.Text = "" Then
-			ObjekRegionBox = 0.0
+			AchseBox = 0.0
 		Else
 			If IsNumeric(BoZuAchseV.Text) Then
-				ObjekRegionBox = CDbl(BoZuAchseV.Text)
+				AchseBox = CDbl(BoZuAchseV.Text)
 			Else
-				ObjekRegionBox = 0.0
+				AchseBox = 0.0
 			End If
 		End If
 
@@ -151,15 +151,15 @@ Partial Public Class MODH001
 		' The filter is set before SelectObjects, so it applies to the selection prompt that
 		' follows. The numeric value is passed through unchanged as a SelectionFilter.
 		Auswahl.SetSelectionFilter(CType(28223, Bentley.ProStructures.SelectionFilter))
-		Selection = Auswahl.SelectObjects(MODL003.Text)
+		ObjektAnzahl = Auswahl.SelectObjects(MODL003.Text)
 		Dim [global] As New CadSystem.PsApplication
 
 		' A result of 0 means nothing was picked. If EnableReturnForAll is set, the command falls
 		' back to SelectAllObjects. Otherwise MODL004 goes to the command line and the method
 		' returns.
-		If Selection = 0 Then
+		If ObjektAnzahl = 0 Then
 			If [global].GlobalSettings.EnableReturnForAll = True Then
-				Selection = Auswahl.SelectAllObjects
+				ObjektAnzahl = Auswahl.SelectAllObjects
 			Else
 				ACADEditor.WriteMessage(vbCrLf & MODL004.Text & vbCrLf)
 				Exit Sub
@@ -168,16 +168,16 @@ Partial Public Class MODH001
 
 		' Only a positive result continues. Any other value skips the loop and goes straight to
 		' Close.
-		If Selection > 0 Then
-			' The loop uses Auswahl.ObjectCount, not the value held in Selection. This also covers
+		If ObjektAnzahl > 0 Then
+			' The loop uses Auswahl.ObjectCount, not the value held in ObjektAnzahl. This also covers
 			' the SelectAllObjects fallback.
 			For Index = 0 To Auswahl.ObjectCount - 1
-				ItemPosNr = Auswahl.SelectedObject(Index)
-				oProperties.readFrom(ItemPosNr)
+				ObjektId = Auswahl.SelectedObject(Index)
+				oProperties.readFrom(ObjektId)
 				' SetObjectId points oEdit at the current part. HoleFieldCount and every
 				' hole-field read and write below refer to that part, so this call must come
 				' before them.
-				oEdit.SetObjectId(ItemPosNr)
+				oEdit.SetObjectId(ObjektId)
 				' Parts without hole fields are skipped without any message.
 				If oEdit.HoleFieldCount > 0 Then
 
@@ -2005,7 +2005,7 @@ Partial Public Class MODH001
 									' 0, so an empty or non-numeric box, read as 0.0, matches no
 									' hole. The comparison is exact Double equality: a box value
 									' of 12 matches a stored 12.0 but not 11.9999.
-									If ObjektBohrung.MaximalLength = ObjekRegionBox Then
+									If ObjektBohrung.MaximalLength = AchseBox Then
 										If MODC001.SelectedIndex = 0 Then
 											If MODR005.Checked = True Then
 												ObjektBohrung.ThreadedHole = False
@@ -3069,7 +3069,7 @@ Partial Public Class MODH001
 									' BoZuAchseV, using exact Double equality. A box value of 30
 									' matches only holes with AxisDistance 30.0. An empty box
 									' matches none, because the outer test needs AxisDistance > 0.
-									If ObjektBohrung.AxisDistance = ObjekRegionBox Then
+									If ObjektBohrung.AxisDistance = AchseBox Then
 										If MODC001.SelectedIndex = 0 Then
 											If MODR005.Checked = True Then
 												ObjektBohrung.ThreadedHole = False
