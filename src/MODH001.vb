@@ -107,7 +107,6 @@ Partial Public Class MODH001
         End If
 
         Dim dAchsenabs As Double
-        Dim nAchsenabs As String
         If BoZuAchseV.Text = "" Then
             dAchsenabs = 0
         Else
@@ -118,8 +117,7 @@ Partial Public Class MODH001
                 dAchsenabs = BoZuAchseV.Text
             Else
                 dAchsenabs = 0
-                nAchsenabs = MODL004.Text & vbCrLf
-                Utils.oPsMsg(nAchsenabs)
+                Utils.oPsMsg(MODL004.Text & vbCrLf)
                 Exit Sub
             End If
         End If
@@ -561,7 +559,6 @@ Partial Public Class MODH001
         End If
 
         Dim dAchsenabs As Double
-        Dim nAchsenabs As String
         If BoZuAchseV.Text = "" Then
             dAchsenabs = 0
         Else
@@ -569,8 +566,7 @@ Partial Public Class MODH001
                 dAchsenabs = BoZuAchseV.Text
             Else
                 dAchsenabs = 0
-                nAchsenabs = MODL004.Text & vbCrLf
-                Utils.oPsMsg(nAchsenabs)
+                Utils.oPsMsg(MODL004.Text & vbCrLf)
                 Exit Sub
             End If
         End If
