@@ -120,66 +120,55 @@ Partial Public Class MODH001
         Dim ControlTempPath As String = PSTempPath() + "\PST_Modifications.tmp"
         Dim ControlArray As New ArrayList
         Dim AllControls As Control
-        Dim sControl As Windows.Forms.Control
         ' Only the form, TabControl1, both tab pages and the six group boxes are walked. A control
         ' nested one level deeper in any of them is not written.
         For Each AllControls In Me.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In TabControl1.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In MODT001.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In MODT002.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In MODG001.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In MODG002.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In MODG003.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In MODG004.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In MODG005.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
         For Each AllControls In MODG006.Controls
-            sControl = CType(AllControls, System.Windows.Forms.Control)
-            ControlArray.Add(sControl)
+            ControlArray.Add(AllControls)
 
         Next
 
