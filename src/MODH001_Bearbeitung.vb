@@ -119,79 +119,79 @@ Partial Public Class MODH001
         ' The settings file sits in the temp folder from the global settings.
         Dim ControlTempPath As String = PSTempPath() + "\PST_Modifications.tmp"
         Dim ControlArray As New ArrayList
-        Dim AllControls As Control
+        Dim ctl As Control
         ' Only the form, TabControl1, both tab pages and the six group boxes are walked. A control
         ' nested one level deeper in any of them is not written.
-        For Each AllControls In Me.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In Me.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In TabControl1.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In TabControl1.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In MODT001.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In MODT001.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In MODT002.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In MODT002.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In MODG001.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In MODG001.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In MODG002.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In MODG002.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In MODG003.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In MODG003.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In MODG004.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In MODG004.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In MODG005.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In MODG005.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In MODG006.Controls
-            ControlArray.Add(AllControls)
+        For Each ctl In MODG006.Controls
+            ControlArray.Add(ctl)
 
         Next
 
-        For Each AllControls In ControlArray
+        For Each ctl In ControlArray
             ' Each control writes one "<Name>ena=<True|False>" line, then at most one state line
             ' keyed "che=", "ind=" or "txt=". For example, "MODC002ena=True" is followed by
             ' "MODC002ind=1". Types are matched exactly, so a subclass of CheckBox or TextBox only
             ' gets its enabled line.
-            ControlTemp = ControlTemp + AllControls.Name + "ena=" & AllControls.Enabled & vbNewLine
-            If AllControls.GetType() Is GetType(CheckBox) Then
-                Dim allCBs As CheckBox = AllControls
-                ControlTemp = ControlTemp + allCBs.Name + "che=" & allCBs.Checked & vbNewLine
-            ElseIf AllControls.GetType() Is GetType(RadioButton) Then
-                Dim rbuttons As RadioButton = AllControls
-                ControlTemp = ControlTemp + rbuttons.Name + "che=" & rbuttons.Checked & vbNewLine
-            ElseIf AllControls.GetType() Is GetType(ComboBox) Then
-                Dim allCombos As ComboBox = AllControls
-                ControlTemp = ControlTemp + allCombos.Name + "ind=" & allCombos.SelectedIndex & vbNewLine
-            ElseIf AllControls.GetType() Is GetType(TextBox) Then
-                ControlTemp = ControlTemp + AllControls.Name + "txt=" + AllControls.Text + vbNewLine
-            ElseIf AllControls.GetType() Is GetType(TabControl) Then
-                Dim allTabs As TabControl = CType(AllControls, TabControl)
-                ControlTemp = ControlTemp + allTabs.Name + "ind=" & allTabs.SelectedIndex & vbNewLine
+            ControlTemp = ControlTemp + ctl.Name + "ena=" & ctl.Enabled & vbNewLine
+            If ctl.GetType() Is GetType(CheckBox) Then
+                Dim chk As CheckBox = ctl
+                ControlTemp = ControlTemp + chk.Name + "che=" & chk.Checked & vbNewLine
+            ElseIf ctl.GetType() Is GetType(RadioButton) Then
+                Dim rb As RadioButton = ctl
+                ControlTemp = ControlTemp + rb.Name + "che=" & rb.Checked & vbNewLine
+            ElseIf ctl.GetType() Is GetType(ComboBox) Then
+                Dim cbo As ComboBox = ctl
+                ControlTemp = ControlTemp + cbo.Name + "ind=" & cbo.SelectedIndex & vbNewLine
+            ElseIf ctl.GetType() Is GetType(TextBox) Then
+                ControlTemp = ControlTemp + ctl.Name + "txt=" + ctl.Text + vbNewLine
+            ElseIf ctl.GetType() Is GetType(TabControl) Then
+                Dim tc As TabControl = CType(ctl, TabControl)
+                ControlTemp = ControlTemp + tc.Name + "ind=" & tc.SelectedIndex & vbNewLine
             End If
         Next
         ' Replaces the whole settings file on every search or removal run.
