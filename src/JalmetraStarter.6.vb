@@ -106,8 +106,8 @@ Partial Public Class JalmetraStarter
                         End If
                     ElseIf item.GetType Is GetType(RadioButton) Then
                         If item.Name & "che" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then
-                            Dim chk As RadioButton = item
-                            chk.Checked = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
+                            Dim rb As RadioButton = item
+                            rb.Checked = Right(Mid(text(ix), InStr(text(ix), "="), 10), Len(Mid(text(ix), InStr(text(ix), "="), 10)) - 1)
                         End If
                     ElseIf item.GetType Is GetType(ComboBox) Then
                         If item.Name & "ind" = Left(text(ix), Len(text(ix)) - Len(Mid(text(ix), InStr(text(ix), "="), 100))) Then
