@@ -142,7 +142,6 @@ Partial Public Class JalmetraStarter
                 If Left(Records(l), 7) = "COMM047" Then ResourcePSTResources.NoPSObject = Right(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300), Len(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300)) - 1)
                 If Left(Records(l), 7) = "COMM048" Then ResourcePSTResources.NoPosGroup = Right(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300), Len(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300)) - 1)
                 If Left(Records(l), 7) = "COMM049" Then ResourcePSTResources.NoAdobe = Right(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300), Len(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300)) - 1)
-                If Left(Records(l), 7) = "COMM049" Then ResourcePSTResources.NoAdobe = Right(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300), Len(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300)) - 1)
                 ' MainPartwithoutSubparts is read from COMM050 and ChangeFromViewPort from
                 ' COMM051. A resource file that ends earlier leaves these two in English.
                 If Left(Records(l), 7) = "COMM050" Then ResourcePSTResources.MainPartwithoutSubparts = Right(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300), Len(Mid(Records(l), InStr(Records(l), "=", CompareMethod.Binary), 300)) - 1)
