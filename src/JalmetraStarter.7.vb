@@ -87,10 +87,10 @@ Partial Public Class JalmetraStarter
 
     Sub Hintergrundfarbe()
         Dim prefs As Autodesk.AutoCAD.Interop.AcadPreferences = Autodesk.AutoCAD.ApplicationServices.Application.Preferences
-        Dim SD As Long
+        Dim Farbwert As Long
         ' The colour is shown as its raw integer value, without being split into components.
-        SD = prefs.Display.GraphicsWinModelBackgrndColor
-        MsgBox("Aktuelle Hintergrundfarbe ist: " & SD)
+        Farbwert = prefs.Display.GraphicsWinModelBackgrndColor
+        MsgBox("Aktuelle Hintergrundfarbe ist: " & Farbwert)
     End Sub
 
     ''' <summary>
@@ -112,29 +112,29 @@ Partial Public Class JalmetraStarter
         Dim PressText3 As String = "select new main part:"
         Dim PressText4 As String = "new main part must be selected from parts of the selected group"
         If File.Exists(PSTResourceFile) Then
-            Dim intLaeng As Long = 0
+            Dim intZeile As Long = 0
             Dim strTextZeilenArray = File.ReadAllLines(PSTResourceFile, Encoding.Default)
-            While Not (intLaeng > strTextZeilenArray.Length - 1)
+            While Not (intZeile > strTextZeilenArray.Length - 1)
                 ' Only the first seven characters are compared, so any line that starts with this
                 ' key also matches.
-                If Left(strTextZeilenArray(intLaeng), 7) = "MSWM001" Then
+                If Left(strTextZeilenArray(intZeile), 7) = "MSWM001" Then
                     ' Each resource line looks like KEY=text. Mid starts at the "=" and takes up
                     ' to 300 characters, and Right then drops that "=". For example, "MSWM001=Pick
                     ' part" gives "=Pick part", which becomes "Pick part". A later line with the
                     ' same key overwrites an earlier one. When the file or a key is missing, the
                     ' default text stays.
-                    PressText1 = Right(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300)) - 1)
+                    PressText1 = Right(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300)) - 1)
                 End If
-                If Left(strTextZeilenArray(intLaeng), 7) = "MSWM002" Then
-                    PressText2 = Right(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300)) - 1)
+                If Left(strTextZeilenArray(intZeile), 7) = "MSWM002" Then
+                    PressText2 = Right(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300)) - 1)
                 End If
-                If Left(strTextZeilenArray(intLaeng), 7) = "MSWM003" Then
-                    PressText3 = Right(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300)) - 1)
+                If Left(strTextZeilenArray(intZeile), 7) = "MSWM003" Then
+                    PressText3 = Right(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300)) - 1)
                 End If
-                If Left(strTextZeilenArray(intLaeng), 7) = "MSWM004" Then
-                    PressText4 = Right(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300)) - 1)
+                If Left(strTextZeilenArray(intZeile), 7) = "MSWM004" Then
+                    PressText4 = Right(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300)) - 1)
                 End If
-                intLaeng += 1
+                intZeile += 1
             End While
         End If
 
@@ -235,13 +235,13 @@ Partial Public Class JalmetraStarter
     Sub Update_Gruppennamen()
         Dim PressText As String = " groups with a plate as main part have been updated"
         If File.Exists(PSTResourceFile) Then
-            Dim intLaeng As Long = 0
+            Dim intZeile As Long = 0
             Dim strTextZeilenArray = File.ReadAllLines(PSTResourceFile, Encoding.Default)
-            While Not (intLaeng > strTextZeilenArray.Length - 1)
-                If Left(strTextZeilenArray(intLaeng), 7) = "UGNM001" Then
-                    PressText = Right(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intLaeng), InStr(strTextZeilenArray(intLaeng), "=", CompareMethod.Binary), 300)) - 1)
+            While Not (intZeile > strTextZeilenArray.Length - 1)
+                If Left(strTextZeilenArray(intZeile), 7) = "UGNM001" Then
+                    PressText = Right(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300), Len(Mid(strTextZeilenArray(intZeile), InStr(strTextZeilenArray(intZeile), "=", CompareMethod.Binary), 300)) - 1)
                 End If
-                intLaeng += 1
+                intZeile += 1
             End While
         End If
 
