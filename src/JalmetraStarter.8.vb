@@ -37,44 +37,44 @@ Partial Public Class JalmetraStarter
         For Each mPsCont As Control In mGrdForm.GRDG002.Controls
             alControl.Add(mPsCont)
         Next
-        Dim mVar As Long
+        Dim mLineNr As Long
         If System.IO.File.Exists(PSTResourceFile()) Then
-            mVar = 0
+            mLineNr = 0
             Dim iLine() As String
             iLine = System.IO.File.ReadAllLines(PSTResourceFile, System.Text.Encoding.Default)
-            Do While mVar <= UBound(iLine)
-                If Left(iLine(mVar), 3) = "GRD" Then
-                    If mGrdForm.Name = Left(iLine(mVar), 7) Then
+            Do While mLineNr <= UBound(iLine)
+                If Left(iLine(mLineNr), 3) = "GRD" Then
+                    If mGrdForm.Name = Left(iLine(mLineNr), 7) Then
                         ' The value is everything after the first "=", up to 299 characters. For
                         ' example, "GRDL001=Name" sets "Name". A GRD line without "=" makes Mid
                         ' start at 0, which throws. The key is always the first 7 characters, so
                         ' only 7-character control names can match.
-                        mGrdForm.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
+                        mGrdForm.Text = Right(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300), Len(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300)) - 1)
                     End If
                     For Each mControlStart As Control In alControl
                         If mControlStart.GetType Is GetType(Label) Then
-                            If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
+                            If mControlStart.Name = Left(iLine(mLineNr), 7) Then
+                                mControlStart.Text = Right(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300), Len(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(Button) Then
-                            If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
+                            If mControlStart.Name = Left(iLine(mLineNr), 7) Then
+                                mControlStart.Text = Right(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300), Len(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(TabPage) Then
-                            If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
+                            If mControlStart.Name = Left(iLine(mLineNr), 7) Then
+                                mControlStart.Text = Right(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300), Len(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(CheckBox) Then
-                            If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
+                            If mControlStart.Name = Left(iLine(mLineNr), 7) Then
+                                mControlStart.Text = Right(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300), Len(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(RadioButton) Then
-                            If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
+                            If mControlStart.Name = Left(iLine(mLineNr), 7) Then
+                                mControlStart.Text = Right(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300), Len(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300)) - 1)
                             End If
                         ElseIf mControlStart.GetType Is GetType(GroupBox) Then
-                            If mControlStart.Name = Left(iLine(mVar), 7) Then
-                                mControlStart.Text = Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1)
+                            If mControlStart.Name = Left(iLine(mLineNr), 7) Then
+                                mControlStart.Text = Right(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300), Len(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300)) - 1)
                             End If
 
 
@@ -82,73 +82,73 @@ Partial Public Class JalmetraStarter
                             ' Every matching line appends one item, so several lines with the same
                             ' name build the list in file order. This runs before the saved index
                             ' is applied, so that index refers to this list.
-                            If mControlStart.Name = Left(iLine(mVar), 7) Then
+                            If mControlStart.Name = Left(iLine(mLineNr), 7) Then
                                 Dim cmb1 As ComboBox = mControlStart
-                                cmb1.Items.Add(Right(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300), Len(Mid(iLine(mVar), InStr(iLine(mVar), "="), 300)) - 1))
+                                cmb1.Items.Add(Right(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300), Len(Mid(iLine(mLineNr), InStr(iLine(mLineNr), "="), 300)) - 1))
                             End If
                         End If
 
                     Next
                 End If
 
-                mVar = mVar + 1
+                mLineNr = mLineNr + 1
 
             Loop
         End If
 
-        Dim mConvText As String
+        Dim mStateFile As String
         Dim mLine() As String
 
-        mConvText = PSTTempPath() & "\PST_Groupdisplay.tmp"
+        mStateFile = PSTTempPath() & "\PST_Groupdisplay.tmp"
 
-        If System.IO.File.Exists(mConvText) Then
+        If System.IO.File.Exists(mStateFile) Then
 
-            mVar = 0
-            mLine = System.IO.File.ReadAllLines(mConvText, System.Text.Encoding.Default)
-            Do While mVar <= UBound(mLine)
+            mLineNr = 0
+            mLine = System.IO.File.ReadAllLines(mStateFile, System.Text.Encoding.Default)
+            Do While mLineNr <= UBound(mLine)
                 For Each mControlStart As Control In alControl
                     ' The key is the text before the first "=", found by cutting the "=value" part
                     ' (at most 100 characters) off the end. The value after "=" is read from a
                     ' 10-character window, so only 9 characters come through; a text box takes
                     ' the whole line after "=". For example, "GRDC001che=True" gives the key
                     ' "GRDC001che" and the value "True".
-                    If mControlStart.Name & "ena" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
+                    If mControlStart.Name & "ena" = Left(mLine(mLineNr), Len(mLine(mLineNr)) - Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 100))) Then
                         ' Only the exact text "True" enables the control. Any other value disables
                         ' it.
-                        If Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1) = "True" Then
+                        If Right(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10), Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10)) - 1) = "True" Then
                             mControlStart.Enabled = True
                         Else
                             mControlStart.Enabled = False
                         End If
                     End If
                     If mControlStart.GetType Is GetType(CheckBox) Then
-                        If mControlStart.Name & "che" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
+                        If mControlStart.Name & "che" = Left(mLine(mLineNr), Len(mLine(mLineNr)) - Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 100))) Then
                             Dim mCheck As CheckBox = mControlStart
                             ' The value is converted implicitly to Boolean, so it must be "True"
                             ' or "False". Other text throws.
-                            mCheck.Checked = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
+                            mCheck.Checked = Right(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10), Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10)) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(RadioButton) Then
-                        If mControlStart.Name & "che" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
+                        If mControlStart.Name & "che" = Left(mLine(mLineNr), Len(mLine(mLineNr)) - Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 100))) Then
                             Dim mCheck As RadioButton = mControlStart
-                            mCheck.Checked = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
+                            mCheck.Checked = Right(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10), Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10)) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(ComboBox) Then
-                        If mControlStart.Name & "ind" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
+                        If mControlStart.Name & "ind" = Left(mLine(mLineNr), Len(mLine(mLineNr)) - Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 100))) Then
                             Dim mCheck As ComboBox = mControlStart
 
                             ' The index must be inside the item list built from the resource file,
                             ' or setting it throws.
-                            mCheck.SelectedIndex = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
+                            mCheck.SelectedIndex = Right(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10), Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10)) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(TextBox) Then
-                        If mControlStart.Name & "txt" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "=")))) Then
-                            mControlStart.Text = Right(Mid(mLine(mVar), InStr(mLine(mVar), "=")), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="))) - 1)
+                        If mControlStart.Name & "txt" = Left(mLine(mLineNr), Len(mLine(mLineNr)) - Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "=")))) Then
+                            mControlStart.Text = Right(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "=")), Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="))) - 1)
                         End If
                     ElseIf mControlStart.GetType Is GetType(TabControl) Then
-                        If mControlStart.Name & "ind" = Left(mLine(mVar), Len(mLine(mVar)) - Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 100))) Then
+                        If mControlStart.Name & "ind" = Left(mLine(mLineNr), Len(mLine(mLineNr)) - Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 100))) Then
                             Dim mCheck As TabControl = mControlStart
-                            mCheck.SelectedIndex = Right(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10), Len(Mid(mLine(mVar), InStr(mLine(mVar), "="), 10)) - 1)
+                            mCheck.SelectedIndex = Right(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10), Len(Mid(mLine(mLineNr), InStr(mLine(mLineNr), "="), 10)) - 1)
                         End If
                     End If
 
@@ -156,7 +156,7 @@ Partial Public Class JalmetraStarter
                 Next
 
 
-                mVar = mVar + 1
+                mLineNr = mLineNr + 1
 
             Loop
 
@@ -189,18 +189,18 @@ Partial Public Class JalmetraStarter
         Dim oPsMainGroupProps As New PsObjectProperties ' Daten des Hauptteils
         Dim msp As Long
         Dim lCount As Integer
-        Dim lObjID As Integer
+        Dim lLastIndex As Integer
         Dim alGroupPosNum As New ArrayList
         Dim alGroupCurrent As New ArrayList
         Dim alMainPartID As New ArrayList
 
-        Dim alGroupSelect As Long
+        Dim lGroupCount As Long
         Dim lGroupCurrent As Long
 
         Dim msgdspmng As New PsDisplayClassManager ' fürs ausblenden der Zuschnite
 
         Dim sCselection As New PsSelection
-        lObjID = -1
+        lLastIndex = -1
         mSelectionAll.SetSelectionFilter(0)
         msp = mSelectionAll.SelectObjects(GetPSTResources.Selection)
         Dim AsApp As New PsApplication
@@ -219,7 +219,7 @@ Partial Public Class JalmetraStarter
         If msp > 0 Then
 
             ' Only main parts of a group with a non-empty Posnum are collected. Ungrouped objects
-            ' go to sSelection. Other group members are skipped. lObjID starts at -1, so it ends
+            ' go to sSelection. Other group members are skipped. lLastIndex starts at -1, so it ends
             ' as the last index of mSelection.
             For lCount = 0 To mSelectionAll.ObjectCount - 1
                 msp = mSelectionAll.SelectedObject(lCount)
@@ -230,7 +230,7 @@ Partial Public Class JalmetraStarter
                     If oPsGroup.IsMainPart(msp) Then
                         If oPsGroupProps.Posnum <> "" Then
                             mSelection.AddObject(msp)
-                            lObjID = lObjID + 1
+                            lLastIndex = lLastIndex + 1
                         End If
 
                     End If
@@ -243,11 +243,11 @@ Partial Public Class JalmetraStarter
         End If
         Dim mPsdGroups() As PsdGroupData
         ' -1 means no main part with a position number was picked, so the dialog is never shown.
-        If lObjID > -1 Then
+        If lLastIndex > -1 Then
 
             Dim PartSelection As New PsSelection
-            Dim GroupFound As Double
-            ReDim mPsdGroups(lObjID)
+            Dim PosnumValue As Double
+            ReDim mPsdGroups(lLastIndex)
             Dim itemp As Long
             For itemp = 0 To mSelection.ObjectCount - 1
                 msp = mSelection.SelectedObject(itemp)
@@ -261,11 +261,11 @@ Partial Public Class JalmetraStarter
                     ' first "}" is used. For example, "{A}12" becomes 12. Val reads the leading
                     ' digits, so "12a" becomes 12 as well.
                     If oPsGroupProps.Posnum.Contains("}") Then
-                        GroupFound = Val(Right(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100), Len(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100)) - 1))
+                        PosnumValue = Val(Right(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100), Len(Mid(oPsGroupProps.Posnum, InStr(oPsGroupProps.Posnum, "}"), 100)) - 1))
                     Else
-                        GroupFound = Val(oPsGroupProps.Posnum)
+                        PosnumValue = Val(oPsGroupProps.Posnum)
                     End If
-                    mPsdGroups(itemp).mGroupPosnum = GroupFound
+                    mPsdGroups(itemp).mGroupPosnum = PosnumValue
                     PartSelection.AddObject(msp)
                 End If
             Next
@@ -324,7 +324,7 @@ Partial Public Class JalmetraStarter
         ' is the number of main parts. Otherwise every main part with the first position number is
         ' shown, and the count is the number of distinct position numbers.
         If mGrdForm.GRDR001.Checked Then
-            alGroupSelect = mSelection.ObjectCount
+            lGroupCount = mSelection.ObjectCount
             For lGroupCurrent = 0 To mSelection.ObjectCount - 1
                 msp = mSelection.SelectedObject(CType(lGroupCurrent, Integer))
                 oPsPartGroupProps.readFrom(msp)
@@ -354,7 +354,7 @@ Partial Public Class JalmetraStarter
 
             Next
         Else
-            alGroupSelect = alGroupPosNum.Count
+            lGroupCount = alGroupPosNum.Count
             For lGroupCurrent = 0 To mSelection.ObjectCount - 1
                 msp = mSelection.SelectedObject(CType(lGroupCurrent, Integer))
                 oPsPartGroupProps.readFrom(msp)
@@ -411,11 +411,11 @@ Partial Public Class JalmetraStarter
         mGrdForm.GroupPosNumList = alGroupPosNum
         mGrdForm.GroupsCurrent = alGroupCurrent
         mGrdForm.MainPartIDList = alMainPartID
-        mGrdForm.GroupCount.Text = alGroupSelect
+        mGrdForm.GroupCount.Text = lGroupCount
         ' This is set last, after all lists and fields are in place.
         mGrdForm.GRD_check.Text = "1"
         ' A single group to step through uses the GRDL014 text. Several use the GRDL015 text.
-        If alGroupSelect = 1 Then
+        If lGroupCount = 1 Then
             mGrdForm.GRDB002.Text = mGrdForm.GRDL014.Text
         Else
             mGrdForm.GRDB002.Text = mGrdForm.GRDL015.Text
