@@ -347,7 +347,7 @@ Partial Public Class JalmetraStarter
                     mGrdForm.GRD_PartCount.Text = asSelection.ObjectCount
                     Dim itemp As Integer
                     For itemp = 0 To asSelection.ObjectCount - 1
-                        msp = asSelection.SelectedObject(CType(itemp, Integer))
+                        msp = asSelection.SelectedObject(itemp)
                         sCselection.AddObject(msp)
                     Next
                 End If
@@ -380,7 +380,7 @@ Partial Public Class JalmetraStarter
                     mGrdForm.GRD_PartCount.Text = asSelection.ObjectCount
                     Dim itemp As Integer
                     For itemp = 0 To asSelection.ObjectCount - 1
-                        msp = asSelection.SelectedObject(CType(itemp, Integer))
+                        msp = asSelection.SelectedObject(itemp)
                         sCselection.AddObject(msp)
                     Next
                 End If
