@@ -278,10 +278,9 @@ Partial Public Class JalmetraStarter
 
         ' Without the resource file, the German default texts above are used for all messages.
         If File.Exists(PSTResourceFile) Then
-            Dim path As String = PSTResourceFile()
             Dim lines As String() = Nothing
             Dim zeile As Int64 = 0
-            lines = File.ReadAllLines(path, Encoding.Default)
+            lines = File.ReadAllLines(PSTResourceFile(), Encoding.Default)
 
             Do While Not zeile > lines.Length - 1
                 ' The value starts at the "=" and takes at most 300 characters; dropping the first
