@@ -64,38 +64,35 @@ Partial Public Class JalmetraStarter
 
                     For Each ctrl As Control In FormCtrls
 
-                        Dim Item As Control
-                        Item = ctrl
-
-                        If Item.GetType Is GetType(Label) Then
-                            If Item.Name = Left(STR_Reader(lineCounter), 7) Then
-                                Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                        If ctrl.GetType Is GetType(Label) Then
+                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
                             End If
-                        ElseIf Item.GetType Is GetType(Button) Then
-                            If Item.Name = Left(STR_Reader(lineCounter), 7) Then
-                                Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                        ElseIf ctrl.GetType Is GetType(Button) Then
+                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
                             End If
-                        ElseIf Item.GetType Is GetType(TabPage) Then
-                            If Item.Name = Left(STR_Reader(lineCounter), 7) Then
-                                Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                        ElseIf ctrl.GetType Is GetType(TabPage) Then
+                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
                             End If
-                        ElseIf Item.GetType Is GetType(CheckBox) Then
-                            If Item.Name = Left(STR_Reader(lineCounter), 7) Then
-                                Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                        ElseIf ctrl.GetType Is GetType(CheckBox) Then
+                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
                             End If
-                        ElseIf Item.GetType Is GetType(RadioButton) Then
-                            If Item.Name = Left(STR_Reader(lineCounter), 7) Then
-                                Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                        ElseIf ctrl.GetType Is GetType(RadioButton) Then
+                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
                             End If
-                        ElseIf Item.GetType Is GetType(GroupBox) Then
-                            If Item.Name = Left(STR_Reader(lineCounter), 7) Then
-                                Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                        ElseIf ctrl.GetType Is GetType(GroupBox) Then
+                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
                             End If
-                        ElseIf Item.GetType Is GetType(ComboBox) Then
+                        ElseIf ctrl.GetType Is GetType(ComboBox) Then
                             ' Each matching line adds one item, so the item order follows the file
                             ' order.
-                            If Item.Name = Left(STR_Reader(lineCounter), 7) Then
-                                Dim CTRL2 As ComboBox = Item
+                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
+                                Dim CTRL2 As ComboBox = ctrl
                                 CTRL2.Items.Add(Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1))
                             End If
                         End If
@@ -117,44 +114,42 @@ Partial Public Class JalmetraStarter
             Dim STR_Reader As String() = File.ReadAllLines(CTRLSDependentDataFilePath, System.Text.Encoding.Default)
             Do Until lineCounter > STR_Reader.Length - 1
                 For Each ctrl As Control In FormCtrls
-                    Dim Item As Control
-                    Item = ctrl
                     ' The key is the text before "=". For "EXPC001che=True" (15 chars, "=" at 11),
                     ' Mid gives "=True" (5 chars), so the key is "EXPC001che". The suffix "ena"
                     ' sets Enabled, and only the exact value "True" enables the control.
-                    If Item.Name & "ena" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                    If ctrl.Name & "ena" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
                         If Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1) = "True" Then
-                            Item.Enabled = True
+                            ctrl.Enabled = True
                         Else
-                            Item.Enabled = False
+                            ctrl.Enabled = False
                         End If
                     End If
-                    If Item.GetType Is GetType(CheckBox) Then
-                        If Item.Name & "che" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
-                            Dim CTRL2 As CheckBox = Item
+                    If ctrl.GetType Is GetType(CheckBox) Then
+                        If ctrl.Name & "che" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                            Dim CTRL2 As CheckBox = ctrl
                             ' The text is converted implicitly, so anything other than a Boolean
                             ' string raises an error.
                             CTRL2.Checked = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
                         End If
-                    ElseIf Item.GetType Is GetType(RadioButton) Then
-                        If Item.Name & "che" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
-                            Dim CTRL2 As RadioButton = Item
+                    ElseIf ctrl.GetType Is GetType(RadioButton) Then
+                        If ctrl.Name & "che" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                            Dim CTRL2 As RadioButton = ctrl
                             CTRL2.Checked = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
                         End If
-                    ElseIf Item.GetType Is GetType(ComboBox) Then
-                        If Item.Name & "ind" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
-                            Dim CTRL2 As ComboBox = Item
+                    ElseIf ctrl.GetType Is GetType(ComboBox) Then
+                        If ctrl.Name & "ind" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                            Dim CTRL2 As ComboBox = ctrl
                             ' Raises an error if the saved index is beyond the items loaded from
                             ' the resource file.
                             CTRL2.SelectedIndex = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
                         End If
-                    ElseIf Item.GetType Is GetType(TextBox) Then
-                        If Item.Name & "txt" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "=")))) Then
-                            Item.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "=")), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="))) - 1)
+                    ElseIf ctrl.GetType Is GetType(TextBox) Then
+                        If ctrl.Name & "txt" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "=")))) Then
+                            ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "=")), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="))) - 1)
                         End If
-                    ElseIf Item.GetType Is GetType(TabControl) Then
-                        If Item.Name & "ind" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
-                            Dim CTRL2 As TabControl = Item
+                    ElseIf ctrl.GetType Is GetType(TabControl) Then
+                        If ctrl.Name & "ind" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                            Dim CTRL2 As TabControl = ctrl
                             CTRL2.SelectedIndex = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
                         End If
                     End If
