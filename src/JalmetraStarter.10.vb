@@ -172,8 +172,7 @@ Partial Public Class JalmetraStarter
             PosY = STR_WNDCFG_Reader(1)
         End If
 
-        Dim ZN As String = Application.DocumentManager.MdiActiveDocument.Name
-        Dim FNWoExt As String = Path.GetFileNameWithoutExtension(ZN)
+        Dim FNWoExt As String = Path.GetFileNameWithoutExtension(Application.DocumentManager.MdiActiveDocument.Name)
 
 
         Form.SAT_Zeichnungsname.Text = FNWoExt
