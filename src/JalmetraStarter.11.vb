@@ -29,18 +29,18 @@ Partial Public Class JalmetraStarter
     <CommandMethod("PST_EINSTELLUNGEN")>
     Public Sub Einstellungen()
         Dim ed As Editor
-        Dim db As Document
+        Dim doc As Document
         ed = Application.DocumentManager.MdiActiveDocument.Editor
-        db = Application.DocumentManager.MdiActiveDocument
+        doc = Application.DocumentManager.MdiActiveDocument
 
-        Dim Outfile As String
+        Dim SettingsFile As String
         Dim app As New Bentley.ProStructures.CadSystem.PsApplication
 
         ' The file name is fixed, and only the folder comes from the ProStructures global
         ' configuration path.
-        Outfile = app.GlobalSettings.ConfigPath & "\PST_MySettings.txt"
+        SettingsFile = app.GlobalSettings.ConfigPath & "\PST_MySettings.txt"
 
-        If System.IO.File.Exists(Outfile) = True Then
+        If System.IO.File.Exists(SettingsFile) = True Then
             Dim Allarray() As String
             Dim i As Long
             Dim tmp As String
@@ -60,7 +60,7 @@ Partial Public Class JalmetraStarter
 
             ' The whole file is read at once. An empty file gives no lines, and the command then
             ' only reports that 0 settings were taken over.
-            Allarray = System.IO.File.ReadAllLines(Outfile)
+            Allarray = System.IO.File.ReadAllLines(SettingsFile)
 
             'Array durchsuchen welche Parameter ge?ndert werden sollen ptDIM
             While i <= Allarray.Length - 1
@@ -1047,7 +1047,7 @@ Partial Public Class JalmetraStarter
         Else
             ' Shown when File.Exists returns False, which also happens when the path cannot be
             ' accessed. Nothing is changed in that case and no total is printed.
-            MsgBox("Die Datei -" & Outfile & vbCrLf & "          Bitte Lesen Sie in der Hilfe das Kapitel über das Tool Einstellungen.")
+            MsgBox("Die Datei -" & SettingsFile & vbCrLf & "          Bitte Lesen Sie in der Hilfe das Kapitel über das Tool Einstellungen.")
 
         End If
 
