@@ -43,7 +43,6 @@ Partial Public Class JalmetraStarter
         If System.IO.File.Exists(SettingsFile) = True Then
             Dim Allarray() As String
             Dim i As Long
-            Dim tmp As String
             Dim LetzterWert As Long
             Dim nWert As Long
             Dim acad_pref As Acad.AcadPreferences
@@ -56,7 +55,6 @@ Partial Public Class JalmetraStarter
             i = 0
             nWert = 0
             LetzterWert = 0
-            tmp = ""
 
             ' The whole file is read at once. An empty file gives no lines, and the command then
             ' only reports that 0 settings were taken over.
