@@ -26,20 +26,20 @@ Partial Public Class JalmetraStarter
         Dialogposition_reset()
     End Sub
     Public Sub Dialogposition_reset()
-        Dim mdD_path As String
-        mdD_path = PSTTempPath()
+        Dim mTempPath As String
+        mTempPath = PSTTempPath()
 
-        Dim mD_File_Params As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(mdD_path)
+        Dim mTempFolder As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(mTempPath)
         ' If the temp folder does not exist, nothing is deleted and no error is raised.
-        If System.IO.Directory.Exists(mdD_path) Then
+        If System.IO.Directory.Exists(mTempPath) Then
             Dim mFI As System.IO.FileInfo
             ' Only the two window-configuration patterns are deleted; other files in the temp
             ' folder stay. A delete that fails throws out of the method and leaves the remaining
             ' files in place.
-            For Each mFI In mD_File_Params.GetFiles("*_WndCfg.sve")
+            For Each mFI In mTempFolder.GetFiles("*_WndCfg.sve")
                 mFI.Delete()
             Next
-            For Each mFI In mD_File_Params.GetFiles("*_WndCfg.tmp")
+            For Each mFI In mTempFolder.GetFiles("*_WndCfg.tmp")
                 mFI.Delete()
             Next
         End If
