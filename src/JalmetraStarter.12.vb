@@ -115,7 +115,7 @@ Partial Public Class JalmetraStarter
             If (Not (TypeOf (o) Is PsdGroupData)) Then
                 Throw New ArgumentException(
                   "o muss vom Typ 'PsdGroupData'sein, ist aber vom Typ '" _
-                  & TypeName(o).ToString & "'.")
+                  & TypeName(o) & "'.")
             Else
                 Dim other As PsdGroupData = CType(o, PsdGroupData)
                 If (other.mGroupPosnum = Me.mGroupPosnum) Then
