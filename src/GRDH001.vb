@@ -47,24 +47,24 @@ Public Class GRDH001
         ' The state file gets one line per entry: the control name, a key and "=" with the value,
         ' for example "GRD_Nameena=True" followed by "GRD_Nametxt=abc". Only the form and the
         ' three group boxes are walked, one level deep.
-        Dim TempPath As String = PSTempPath() & "\PST_Groupdisplay.tmp"
-        Dim GRDTextList As New ArrayList
+        Dim TempFile As String = PSTempPath() & "\PST_Groupdisplay.tmp"
+        Dim GRDControls As New ArrayList
         For Each c As Control In Me.Controls
-            GRDTextList.Add(c)
+            GRDControls.Add(c)
         Next
         For Each g As Control In GRDG001.Controls
-            GRDTextList.Add(g)
+            GRDControls.Add(g)
         Next
         For Each g As Control In GRDG003.Controls
-            GRDTextList.Add(g)
+            GRDControls.Add(g)
         Next
         For Each g As Control In GRDG002.Controls
-            GRDTextList.Add(g)
+            GRDControls.Add(g)
         Next
 
         ' Types are matched exactly, so a subclass of TextBox or RadioButton, like every label, is
         ' recorded only with its enabled flag.
-        For Each c As Control In GRDTextList
+        For Each c As Control In GRDControls
             checkString += c.Name & "ena=" & c.Enabled & vbNewLine
             'each type of control needs to be handled individually 
             If c.GetType() Is GetType(CheckBox) Then
@@ -83,7 +83,7 @@ Public Class GRDH001
                 checkString += tab.Name & "ind=" & tab.SelectedIndex & vbNewLine
             End If
         Next c
-        File.WriteAllText(TempPath, checkString)
+        File.WriteAllText(TempFile, checkString)
         ' Position speichern
         Dim WindowConfig As String = ""
         Dim WindowConfigPath As String = PSTempPath() & "\PST_Groupdisplay_WndCfg.tmp"
