@@ -98,7 +98,6 @@ Public Class GRDH001
         Dim oProperty As New PsObjectProperties
         Dim oGroup As New PsObjectGroup
         Dim oGroupProperty As New PsGroupProperties
-        Dim GroupCheck As Long = 0
         Dim oPSDispManager As New PsDisplayClassManager
         Dim SelectionAllCopy As New PsSelection
 
@@ -249,7 +248,6 @@ Public Class GRDH001
         Dim oProperty As New PsObjectProperties
         Dim oGroup As New PsObjectGroup
         Dim oGroupProperty As New PsGroupProperties
-        Dim GroupCheck As Long = 0
 
         GroupsCurrent.Clear()
         If GRDR002.Checked Then
@@ -375,9 +373,7 @@ Public Class GRDH001
                 Dim oProperty As New PsObjectProperties
                 Dim oGroup As New PsObjectGroup
                 Dim oGroupProperty As New PsGroupProperties
-                Dim GroupCheck As Long = 0
                 Dim GroupPartID As Long
-                Dim PartCheck As Long = 0
 
                 GroupsCurrent.Clear()
                 GroupCount.Text = GroupPosNumList.Count
@@ -442,7 +438,6 @@ Public Class GRDH001
                 Dim oProperty As New PsObjectProperties
                 Dim oGroup As New PsObjectGroup
                 Dim oGroupProperty As New PsGroupProperties
-                Dim GroupCheck As Long = 0
                 Dim PartCheck As Long = 0
 
                 ' Back in single mode, the count becomes one per selected object. GRD_ID becomes
@@ -523,7 +518,6 @@ Public Class GRDH001
         Dim oProperty As New PsObjectProperties
         Dim oGroup As New PsObjectGroup
         Dim oGroupProperty As New PsGroupProperties
-        Dim GroupCheck As Long = 0
         If GRDR002.Checked Then
             ' Matching uses GroupPosNumList rather than GRD_PosNum, so text typed into the
             ' position number field changes neither which groups are written nor their stored
