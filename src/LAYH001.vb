@@ -34,22 +34,22 @@ Public Class LAYH001
         Dim s As String = ""
         Dim TempFile As String = PSTempPath() + "\PST_Layout.tmp"
         Dim Ctrl As Control
-        Dim Controls As New ArrayList
+        Dim CtrlList As New ArrayList
 
         ' Controls inside GroupBox1 are not in Me.Controls, so they are collected separately. Each
         ' control then adds one line per value, e.g. "LAYO002ena=True" and "LAYO002che=False", or
         ' "LAYC001ind=3" for a combo box.
         For Each Ctrl In Me.Controls
 
-            Controls.Add(Ctrl)
+            CtrlList.Add(Ctrl)
         Next
 
         For Each Ctrl In GroupBox1.Controls
 
-            Controls.Add(Ctrl)
+            CtrlList.Add(Ctrl)
         Next
 
-        For Each Ctrl In Controls
+        For Each Ctrl In CtrlList
 
             s = s & Ctrl.Name & "ena=" & Ctrl.Enabled & vbNewLine
 
@@ -396,14 +396,14 @@ Public Class LAYH001
                     t.Close()
 
                 ElseIf uiProper.ObjectType = ObjectType.BoltModifier Then
-                    Dim m_oPrimitive As PsPrimitive = Nothing
+                    Dim oPrimitive As PsPrimitive = Nothing
                     Dim t As PsTransaction = New PsTransaction
 
                     Try
 
-                        t.GetObject(idObject, PsOpenMode.ForWrite, m_oPrimitive)
+                        t.GetObject(idObject, PsOpenMode.ForWrite, oPrimitive)
 
-                        m_oPrimitive.BuildBody(ModelBuild.OnlyNormal)
+                        oPrimitive.BuildBody(ModelBuild.OnlyNormal)
 
                     Catch ex As Runtime.Exception
 
