@@ -295,9 +295,8 @@ Public Class LAYH001
                         End If
 
                         Dim editShape As PsEditShapeModification = New PsEditShapeModification
-                        Dim sID As Long = sel.SelectedObject(i)
 
-                        editShape.SetObjectId(sID)
+                        editShape.SetObjectId(sel.SelectedObject(i))
 
                         If DA_Acis.Checked Then
 
@@ -358,9 +357,8 @@ Public Class LAYH001
                             End If
                         End If
                         Dim editShape As PsEditPlateModification = New PsEditPlateModification
-                        Dim sID As Long = sel.SelectedObject(i)
 
-                        editShape.SetObjectId(sID)
+                        editShape.SetObjectId(sel.SelectedObject(i))
 
                         If DA_Acis.Checked Then
 
