@@ -56,19 +56,14 @@ Public Class OBSH001
         ' WriteAllText overwrites the file on every search.
         File.WriteAllText(strFileName, str)
 
-        Dim str2 As String = ""
         Dim strFileName2 As String = PSTempPath() & "\" & "PST_Objectbased_Search_WndCfg.tmp"
 
         ' Two lines: Left, then Top.
-        str2 = CStr(Me.Left) & vbNewLine & CStr(Me.Top)
-
-        File.WriteAllText(strFileName2, str2)
+        File.WriteAllText(strFileName2, CStr(Me.Left) & vbNewLine & CStr(Me.Top))
         '========================================================================================================
 
-        Dim str5 As String
-        str5 = ""
         ' Always returns an empty string.
-        Return str5
+        Return ""
     End Function
 
     Private Sub Objektbasierte_Suche_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -263,8 +258,7 @@ Public Class OBSH001
         If stringId.Contains("(") Then
             stringId = stringId.Replace("(", String.Empty)
         End If
-        Dim returnValue As Long = Long.Parse(stringId)
-        Return returnValue
+        Return Long.Parse(stringId)
     End Function
 
     Private Function FilterBasedOnButtonNameSub_FilterSingleObject(btnName As String, partProp As PsObjectProperties, id As Long) As Boolean
