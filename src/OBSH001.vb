@@ -30,21 +30,21 @@ Public Class OBSH001
         Dim strFileName As String = PSTempPath() & "\" & "PST_Objectbased_Search.tmp"
         '-----------------------------------------------
 
-        Dim MyArrayList As New ArrayList
+        Dim ctlList As New ArrayList
 
         ' Only the top-level controls and the tab pages are recorded. Buttons inside the tabs are
         ' not enumerated.
         For Each ctl As Control In Me.Controls
-            MyArrayList.Add(ctl)
+            ctlList.Add(ctl)
         Next
 
         For Each ctl As Control In TabControl1.Controls
-            MyArrayList.Add(ctl)
+            ctlList.Add(ctl)
         Next
 
         '--------------------------------------------------------------------------------------------------------
         '--------------------------------------------------------------------------------------------------------
-        For Each ctl As Control In MyArrayList
+        For Each ctl As Control In ctlList
             ' One line per control, e.g. "OBSB001ena=True". The TabControl adds a second line such
             ' as "TabControl1ind=0".
             str &= ctl.Name & "ena=" & CStr(ctl.Enabled) & vbNewLine
@@ -146,12 +146,12 @@ Public Class OBSH001
         WriteTemp()
         Me.Hide()
 
-        Dim bnt As Button = sender
-        Dim btnName As String = bnt.Name
+        Dim btn As Button = sender
+        Dim btnName As String = btn.Name
 
         ' The ViewPort case matches neither branch, so in a floating viewport nothing is filtered
         ' and the form just closes.
-        Dim mActivePspace As OBSH001.EnumActiveSpace = DetectActiceSpace()
+        Dim mActivePspace As OBSH001.EnumActiveSpace = DetectActiveSpace()
 
         If mActivePspace = EnumActiveSpace.ModelSpace Then
             FilterBasedOnButtonNameSub_FilterModelSpace(btnName)
@@ -161,7 +161,7 @@ Public Class OBSH001
         ' Each search is one-shot, and the dialog closes after filtering.
         Me.Close()
     End Sub
-    Private Function DetectActiceSpace() As OBSH001.EnumActiveSpace
+    Private Function DetectActiveSpace() As OBSH001.EnumActiveSpace
         Dim ed As Editor
         Dim mdoc As Document
         Dim mdatabase As Database
@@ -262,62 +262,62 @@ Public Class OBSH001
     End Function
 
     Private Function FilterBasedOnButtonNameSub_FilterSingleObject(btnName As String, partProp As PsObjectProperties, id As Long) As Boolean
-        Dim flag As Boolean = False
+        Dim isMatch As Boolean = False
         ' Buttons are told apart by their Name string. Renaming a button in the designer silently
         ' makes its search match nothing. An unknown name also returns False.
         If btnName = "BauteilnameSuche" Then
             If partProp.Name = Me.Bauteilname.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "PosNumSuche" Then
             If partProp.Posnum = Me.PosNum.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "VersandnumSuche" Then
             If partProp.Sendnum = Me.Versandnummer.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "OrigPostionsnumSuche" Then
             If partProp.Originalnum = Me.OrigPostionsnum.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "Bemerkung1Suche" Then
             If partProp.Note1 = Me.Bemerkung1.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "Bemerkung2Suche" Then
             If partProp.Note2 = Me.Bemerkung2.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "ArtikelnumSuche" Then
             If partProp.Article = Me.Artikelnum.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "MaterialSuche" Then
             ' These class comparisons use the hidden ID labels, not the displayed names, so the
             ' caller must fill both before showing the form.
             If partProp.Material = Me.MaterialID.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "SichtbarkeitsklasseSuche" Then
             If partProp.DisplayClass = Me.SichtbarkeitsklasseID.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "BereichsklasseSuche" Then
             If partProp.AreaClass = Me.BereichsklasseID.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "BauteilfamilieSuche" Then
             If partProp.FamilyClass = Me.BauteilfamilieID.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "DetailstilSuche" Then
             If partProp.DetailStyleId = Me.DetailstilID.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "ObjekttypeSuche" Then
             If partProp.ObjectType = Me.ObjekttypeID.Text Then
-                flag = True
+                isMatch = True
             End If
         ElseIf btnName = "GruppenstrukturSuche" Then
             Dim partGr As New PsObjectGroup
@@ -332,30 +332,30 @@ Public Class OBSH001
                         ' captions held in the four role labels. Those captions must be set to the
                         ' same strings the caller writes into Gruppenstruktur.
                         If Me.Gruppenstruktur.Text = Me.MainpartwithoutSubparts.Text Then
-                            flag = True
+                            isMatch = True
                         End If
                     Else
                         If Me.Gruppenstruktur.Text = Me.Mainpart.Text Then
-                            flag = True
+                            isMatch = True
                         End If
                     End If
                 Else
                     If Me.Gruppenstruktur.Text = Me.Subpart.Text Then
-                        flag = True
+                        isMatch = True
                     End If
                 End If
             Else
                 If Me.Gruppenstruktur.Text = Me.SinglePart.Text Then
-                    flag = True
+                    isMatch = True
                 End If
             End If
 
         ElseIf btnName = "StilNameSuche" Then
             If partProp.StyleName = Me.lbnStyleName.Text Then
-                flag = True
+                isMatch = True
             End If
         End If
-        Return flag
+        Return isMatch
     End Function
 End Class
 End Namespace
