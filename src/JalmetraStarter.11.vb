@@ -43,7 +43,7 @@ Partial Public Class JalmetraStarter
         If System.IO.File.Exists(SettingsFile) = True Then
             Dim Allarray() As String
             Dim i As Long
-            Dim LetzterWert As Long
+            Dim AnzeigeStufe As Long
             Dim nWert As Long
             Dim acad_pref As Acad.AcadPreferences
             acad_pref = Application.Preferences
@@ -54,7 +54,7 @@ Partial Public Class JalmetraStarter
             ' ANZEIGE_EINSTELLUNGEN line has been read.
             i = 0
             nWert = 0
-            LetzterWert = 0
+            AnzeigeStufe = 0
 
             ' The whole file is read at once. An empty file gives no lines, and the command then
             ' only reports that 0 settings were taken over.
@@ -78,7 +78,7 @@ Partial Public Class JalmetraStarter
                     ' this gives position 22, then "=2", then "2". A value longer than 99
                     ' characters is cut off. A fractional number is rounded when stored in the
                     ' Long, so "1.6" becomes 2.
-                    LetzterWert = CDbl(Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Mid(Allarray(i), InStr(Allarray(i), "=", CompareMethod.Binary), 100), Len(Microsoft.VisualBasic.Mid(Allarray(i), InStr(Allarray(i), "=", CompareMethod.Binary), 100)) - 1))
+                    AnzeigeStufe = CDbl(Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Mid(Allarray(i), InStr(Allarray(i), "=", CompareMethod.Binary), 100), Len(Microsoft.VisualBasic.Mid(Allarray(i), InStr(Allarray(i), "=", CompareMethod.Binary), 100)) - 1))
                 End If
                 If Allarray(i).StartsWith("FILEDIA=") = True Then
                     Dim localWert As Long
@@ -107,13 +107,13 @@ Partial Public Class JalmetraStarter
                     If localWert = gesWert Then
                         nWert = nWert + 1
                         ' A successful setting is printed only at report level 2.
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable FILEDIA " & gesWert & vbCrLf)
                         End If
                     Else
                         ' A failed setting is printed at every report level above 0, so level 1
                         ' shows only the problems.
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable FILEDIA konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -134,11 +134,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("CMDDIA"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable CMDDIA " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable CMDDIA konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -159,11 +159,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("PREVIEWFILTER"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable PREVIEWFILTER " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable PREVIEWFILTER konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -184,11 +184,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("DBLCLKEDIT"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable DBLCLKEDIT " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable DBLCLKEDIT konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -209,11 +209,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("DEMANDLOAD"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable DEMANDLOAD " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable DEMANDLOAD konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -234,11 +234,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("DYNMODE"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable DYNMODE " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable DYNMODE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -259,11 +259,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("ISAVEBAK"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable ISAVEBAK " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable ISAVEBAK konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -284,11 +284,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("MENUBAR"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable MENUBAR " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable MENUBAR konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -309,11 +309,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("OSMODE"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable OSMODE " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable OSMODE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -334,11 +334,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("PROXYSHOW"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable PROXYSHOW " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable PROXYSHOW konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -359,11 +359,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("PROXYNOTICE"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable PROXYNOTICE " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable PROXYNOTICE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -384,11 +384,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("RECOVERYMODE"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable RECOVERYMODE " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable RECOVERYMODE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -409,11 +409,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("REPORTERROR"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable REPORTERROR " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable REPORTERROR konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -434,11 +434,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("SAVETIME"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable SAVETIME " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable SAVETIME konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -459,11 +459,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("QPMODE"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable QPMODE " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable QPMODE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -484,11 +484,11 @@ Partial Public Class JalmetraStarter
                     gesWert = CType(Autodesk.AutoCAD.ApplicationServices.Core.Application.GetSystemVariable("AUTOSNAP"), Long)
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable AUTOSNAP " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocadvariable AUTOSNAP konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -515,11 +515,11 @@ Partial Public Class JalmetraStarter
                     gesWert = acad_pref.Display.GraphicsWinModelBackgrndColor
                     If localWert = gesWert Then
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "Autocad einheitlicher Hintergrund  " & gesWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "Autocad einheitlicher Hintergrund konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -536,17 +536,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.CheckDWG = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CHECKDWG  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.CheckDWG = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CHECKDWG  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CHECKDWG konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -558,17 +558,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.ClearReferences = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARREFERENCES  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.ClearReferences = -1
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARREFERENCES  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARREFERENCES konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -580,17 +580,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.DrawWorkFrameAtHide = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen DRAWWORKFRAMEATHIDE  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.DrawWorkFrameAtHide = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen DRAWWORKFRAMEATHIDE  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen DRAWWORKFRAMEATHIDE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -603,17 +603,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.EnableCrossBolting = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLECROSSBOLTING  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.EnableCrossBolting = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLECROSSBOLTING  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLECROSSBOLTING konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -625,17 +625,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.EnableDoubleClick = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLEDOUBLECLICK  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.EnableDoubleClick = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLEDOUBLECLICK  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLEDOUBLECLICK konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -647,17 +647,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.EnableStaggedDialogs = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLESTAGGEDDIALOGS  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.EnableStaggedDialogs = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLESTAGGEDDIALOGS  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLESTAGGEDDIALOGS konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -669,17 +669,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.FreeHoleDiameterInput = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen FREEHOLEDIAMETERINPUT  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.FreeHoleDiameterInput = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen FREEHOLEDIAMETERINPUT  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen FREEHOLEDIAMETERINPUT konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -691,17 +691,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.FreePlateThickInput = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen FREEPLATETHICKINPUT  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.FreePlateThickInput = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen FREEPLATETHICKINPUT  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen FREEPLATETHICKINPUT konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -713,17 +713,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.GroupSelectable = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen GROUPSELECTABLE  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.GroupSelectable = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen GROUPSELECTABLE  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen GROUPSELECTABLE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -735,17 +735,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.ModifyFlagWhenPosnum = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen MODIFYFLAGWHENPOSNUM  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.ModifyFlagWhenPosnum = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen MODIFYFLAGWHENPOSNUM  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen MODIFYFLAGWHENPOSNUM konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -757,17 +757,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.PlateClipping = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen PLATECLIPPING  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.PlateClipping = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen PLATECLIPPING  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen PLATECLIPPING konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -779,17 +779,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.ShapeClipping = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen SHAPECLIPPING  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.ShapeClipping = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen SHAPECLIPPING  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen SHAPECLIPPING konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -801,17 +801,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.UseAlternativeIcons = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen USEALTERNATIVEICONS  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.UseAlternativeIcons = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen USEALTERNATIVEICONS  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen USEALTERNATIVEICONS konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -823,17 +823,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.UnitDialog = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen UNITDIALOG  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.UnitDialog = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen UNITDIALOG  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen UNITDIALOG konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -845,17 +845,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.DeleteUselessLinks = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen DELETEUSELESSLINKS  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.DeleteUselessLinks = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen DELETEUSELESSLINKS  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen DELETEUSELESSLINKS konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -869,23 +869,23 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.LinksActiveUpdate = 0
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen LINKSACTIVEUPDATE  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.LinksActiveUpdate = 1
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen LINKSACTIVEUPDATE  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 2 Then
                         pst_app.GlobalSettings.LinksActiveUpdate = 2
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen LINKSACTIVEUPDATE  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen LINKSACTIVEUPDATE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -897,17 +897,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.EnableRSSReader = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLERSSREADER  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.EnableRSSReader = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLERSSREADER  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLERSSREADER konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -919,17 +919,17 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.EnableReturnForAll = False
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLERETURNFORALL  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.EnableReturnForAll = True
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLERETURNFORALL  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen ENABLERETURNFORALL konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -943,23 +943,23 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.ClearGroupPosnum = ComparePosition.cpFALSE
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARGROUPPOSNUM  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.ClearGroupPosnum = ComparePosition.cpTRUE
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARGROUPPOSNUM  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 2 Then
                         pst_app.GlobalSettings.ClearGroupPosnum = ComparePosition.cpNOEQUAL
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARGROUPPOSNUM  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARGROUPPOSNUM konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -971,23 +971,23 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.ClearPosnum = ComparePosition.cpFALSE
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARPOSNUM  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.ClearPosnum = ComparePosition.cpTRUE
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARPOSNUM  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 2 Then
                         pst_app.GlobalSettings.ClearPosnum = ComparePosition.cpNOEQUAL
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARPOSNUM  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen CLEARPOSNUM konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
@@ -1001,23 +1001,23 @@ Partial Public Class JalmetraStarter
                     If localWert = 0 Then
                         pst_app.GlobalSettings.ExpertMode = ExpertMode.eNormal
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen EXPERTMODE  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 1 Then
                         pst_app.GlobalSettings.ExpertMode = ExpertMode.eExpert
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen EXPERTMODE  " & localWert & vbCrLf)
                         End If
                     ElseIf localWert = 2 Then
                         pst_app.GlobalSettings.ExpertMode = ExpertMode.eSuperExpert
                         nWert = nWert + 1
-                        If LetzterWert = 2 Then
+                        If AnzeigeStufe = 2 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen EXPERTMODE  " & localWert & vbCrLf)
                         End If
                     Else
-                        If LetzterWert > 0 Then
+                        If AnzeigeStufe > 0 Then
                             ed.WriteMessage(vbCrLf & "ProSteel Festlegungen EXPERTMODE konnte nicht eingestellt werden - bitte Wert überprüfen!" & vbCrLf)
                         End If
                     End If
