@@ -50,50 +50,50 @@ Partial Public Class JalmetraStarter
 
         If File.Exists(PSTResourceFile()) Then
             Dim lineCounter As Long = 0
-            Dim STR_Reader As String() = File.ReadAllLines(PSTResourceFile(), System.Text.Encoding.Default)
-            Do Until lineCounter > STR_Reader.Length - 1
+            Dim fileLines As String() = File.ReadAllLines(PSTResourceFile(), System.Text.Encoding.Default)
+            Do Until lineCounter > fileLines.Length - 1
                 ' Only lines starting with "EXP" apply. The first 7 characters must equal the
                 ' control name, and the text after the first "=" becomes the value. For example,
                 ' "EXPL001=Pfad" gives "Pfad". A line without "=" makes Mid start at 0, which
                 ' raises an error.
-                If Left(STR_Reader(lineCounter), 3) = "EXP" Then
+                If Left(fileLines(lineCounter), 3) = "EXP" Then
 
-                    If Form.Name = Left(STR_Reader(lineCounter), 7) Then
-                        Form.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                    If Form.Name = Left(fileLines(lineCounter), 7) Then
+                        Form.Text = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300)) - 1)
                     End If
 
                     For Each ctrl As Control In FormCtrls
 
                         If ctrl.GetType Is GetType(Label) Then
-                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
-                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                            If ctrl.Name = Left(fileLines(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300)) - 1)
                             End If
                         ElseIf ctrl.GetType Is GetType(Button) Then
-                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
-                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                            If ctrl.Name = Left(fileLines(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300)) - 1)
                             End If
                         ElseIf ctrl.GetType Is GetType(TabPage) Then
-                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
-                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                            If ctrl.Name = Left(fileLines(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300)) - 1)
                             End If
                         ElseIf ctrl.GetType Is GetType(CheckBox) Then
-                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
-                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                            If ctrl.Name = Left(fileLines(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300)) - 1)
                             End If
                         ElseIf ctrl.GetType Is GetType(RadioButton) Then
-                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
-                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                            If ctrl.Name = Left(fileLines(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300)) - 1)
                             End If
                         ElseIf ctrl.GetType Is GetType(GroupBox) Then
-                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
-                                ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1)
+                            If ctrl.Name = Left(fileLines(lineCounter), 7) Then
+                                ctrl.Text = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300)) - 1)
                             End If
                         ElseIf ctrl.GetType Is GetType(ComboBox) Then
                             ' Each matching line adds one item, so the item order follows the file
                             ' order.
-                            If ctrl.Name = Left(STR_Reader(lineCounter), 7) Then
+                            If ctrl.Name = Left(fileLines(lineCounter), 7) Then
                                 Dim CTRL2 As ComboBox = ctrl
-                                CTRL2.Items.Add(Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 300)) - 1))
+                                CTRL2.Items.Add(Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 300)) - 1))
                             End If
                         End If
 
@@ -111,46 +111,46 @@ Partial Public Class JalmetraStarter
 
         If File.Exists(CTRLSDependentDataFilePath) Then
             Dim lineCounter As Long = 0
-            Dim STR_Reader As String() = File.ReadAllLines(CTRLSDependentDataFilePath, System.Text.Encoding.Default)
-            Do Until lineCounter > STR_Reader.Length - 1
+            Dim fileLines As String() = File.ReadAllLines(CTRLSDependentDataFilePath, System.Text.Encoding.Default)
+            Do Until lineCounter > fileLines.Length - 1
                 For Each ctrl As Control In FormCtrls
                     ' The key is the text before "=". For "EXPC001che=True" (15 chars, "=" at 11),
                     ' Mid gives "=True" (5 chars), so the key is "EXPC001che". The suffix "ena"
                     ' sets Enabled, and only the exact value "True" enables the control.
-                    If ctrl.Name & "ena" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
-                        If Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1) = "True" Then
+                    If ctrl.Name & "ena" = Left(fileLines(lineCounter), Len(fileLines(lineCounter)) - Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 100))) Then
+                        If Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10)) - 1) = "True" Then
                             ctrl.Enabled = True
                         Else
                             ctrl.Enabled = False
                         End If
                     End If
                     If ctrl.GetType Is GetType(CheckBox) Then
-                        If ctrl.Name & "che" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                        If ctrl.Name & "che" = Left(fileLines(lineCounter), Len(fileLines(lineCounter)) - Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 100))) Then
                             Dim CTRL2 As CheckBox = ctrl
                             ' The text is converted implicitly, so anything other than a Boolean
                             ' string raises an error.
-                            CTRL2.Checked = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
+                            CTRL2.Checked = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10)) - 1)
                         End If
                     ElseIf ctrl.GetType Is GetType(RadioButton) Then
-                        If ctrl.Name & "che" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                        If ctrl.Name & "che" = Left(fileLines(lineCounter), Len(fileLines(lineCounter)) - Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 100))) Then
                             Dim CTRL2 As RadioButton = ctrl
-                            CTRL2.Checked = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
+                            CTRL2.Checked = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10)) - 1)
                         End If
                     ElseIf ctrl.GetType Is GetType(ComboBox) Then
-                        If ctrl.Name & "ind" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                        If ctrl.Name & "ind" = Left(fileLines(lineCounter), Len(fileLines(lineCounter)) - Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 100))) Then
                             Dim CTRL2 As ComboBox = ctrl
                             ' Raises an error if the saved index is beyond the items loaded from
                             ' the resource file.
-                            CTRL2.SelectedIndex = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
+                            CTRL2.SelectedIndex = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10)) - 1)
                         End If
                     ElseIf ctrl.GetType Is GetType(TextBox) Then
-                        If ctrl.Name & "txt" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "=")))) Then
-                            ctrl.Text = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "=")), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="))) - 1)
+                        If ctrl.Name & "txt" = Left(fileLines(lineCounter), Len(fileLines(lineCounter)) - Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "=")))) Then
+                            ctrl.Text = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "=")), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="))) - 1)
                         End If
                     ElseIf ctrl.GetType Is GetType(TabControl) Then
-                        If ctrl.Name & "ind" = Left(STR_Reader(lineCounter), Len(STR_Reader(lineCounter)) - Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 100))) Then
+                        If ctrl.Name & "ind" = Left(fileLines(lineCounter), Len(fileLines(lineCounter)) - Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 100))) Then
                             Dim CTRL2 As TabControl = ctrl
-                            CTRL2.SelectedIndex = Right(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10), Len(Mid(STR_Reader(lineCounter), InStr(STR_Reader(lineCounter), "="), 10)) - 1)
+                            CTRL2.SelectedIndex = Right(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10), Len(Mid(fileLines(lineCounter), InStr(fileLines(lineCounter), "="), 10)) - 1)
                         End If
                     End If
                 Next
