@@ -33,7 +33,6 @@ Partial Public Class JalmetraStarter
 
     Sub gespiegelte_Objekte()
         Dim ed As Editor = Application.DocumentManager.MdiActiveDocument.Editor()
-        Dim acDoc As Autodesk.AutoCAD.ApplicationServices.Document = Application.DocumentManager.MdiActiveDocument
         Dim objId As Long
 
         Dim PsObjectSelection As New PsSelection
@@ -247,8 +246,6 @@ Partial Public Class JalmetraStarter
 
         Dim ed As Editor
         ed = Application.DocumentManager.MdiActiveDocument.Editor()
-        Dim acDoc As Autodesk.AutoCAD.ApplicationServices.Document
-        acDoc = Application.DocumentManager.MdiActiveDocument
         Dim objId As Long
 
         Dim PsObjectSelection As New PsSelection

@@ -20,7 +20,6 @@ Partial Public Class JalmetraStarter
     Sub Bearbeitung_Dialog()
 
         Dim docEd As Editor = Core.Application.DocumentManager.MdiActiveDocument.Editor
-        Dim db As Document = Core.Application.DocumentManager.MdiActiveDocument
 
         Dim BForm As New MODH001
 
@@ -246,7 +245,6 @@ Partial Public Class JalmetraStarter
     Sub Bearbeitung_Bohrungen_entfernen()
 
         Dim docEd As Editor = Core.Application.DocumentManager.MdiActiveDocument.Editor
-        Dim db As Document = Core.Application.DocumentManager.MdiActiveDocument
 
         Dim p_Object_Id As Int64
         Dim theSelection As New PsSelection
@@ -306,7 +304,6 @@ Partial Public Class JalmetraStarter
     Sub Bearbeitung_Schnitte_entfernen()
 
         Dim docEd As Editor = Core.Application.DocumentManager.MdiActiveDocument.Editor
-        Dim db As Document = Core.Application.DocumentManager.MdiActiveDocument
 
         Dim p_Object_Id As Int64
         Dim theSelection As New PsSelection
@@ -362,7 +359,6 @@ Partial Public Class JalmetraStarter
     Sub Bearbeitung_Polyschnitte_entfernen()
 
         Dim docEd As Editor = Core.Application.DocumentManager.MdiActiveDocument.Editor
-        Dim db As Document = Core.Application.DocumentManager.MdiActiveDocument
 
         Dim p_Object_Id As Int64
         Dim theSelection As New PsSelection
@@ -418,7 +414,6 @@ Partial Public Class JalmetraStarter
     Sub Bearbeitung_Auslassungen_entfernen()
 
         Dim docEd As Editor = Core.Application.DocumentManager.MdiActiveDocument.Editor
-        Dim db As Document = Core.Application.DocumentManager.MdiActiveDocument
 
         Dim p_Object_Id As Int64
         Dim theSelection As New PsSelection

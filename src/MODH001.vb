@@ -32,9 +32,6 @@ Partial Public Class MODH001
         Dim oEditor As Editor
         oEditor = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor
 
-        Dim oDoc As Document
-        oDoc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
-
 
         'variabes
 
@@ -489,9 +486,6 @@ Partial Public Class MODH001
 
         Dim oEditor As Editor
         oEditor = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor
-
-        Dim oDoc As Document
-        oDoc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
 
 
         'variabes

@@ -229,7 +229,6 @@ Partial Public Class MODH001
         WriteTemp()
         Me.Hide()
         Dim Editor As Editor = Application.DocumentManager.MdiActiveDocument.Editor
-        Dim oDoc As Document = Application.DocumentManager.MdiActiveDocument
         ' Selektieren in PS 
         Dim ObjectID As Long
         Dim psSelect As New Bentley.ProStructures.Drawing.PsSelection
@@ -315,7 +314,6 @@ Partial Public Class MODH001
         ' Hidden so the objects can be picked in the drawing while the dialog is TopMost.
         Me.Hide()
         Dim Editor As Editor = Application.DocumentManager.MdiActiveDocument.Editor
-        Dim oDoc As Document = Application.DocumentManager.MdiActiveDocument
         ' Selektieren in PS 
         Dim ObjectID As Long
         Dim psSelect As New Bentley.ProStructures.Drawing.PsSelection

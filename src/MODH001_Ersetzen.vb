@@ -28,7 +28,6 @@ Partial Public Class MODH001
 
 
 		Dim ACADEditor As Editor = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor
-		Dim ACADDoc As Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
 		Dim ObjektAnzahl As Long
 		Dim Auswahl As New PsSelection
 		Dim ObjektId As Long

@@ -26,7 +26,6 @@ Partial Public Class MODH001
     Private Sub FasenSuchen_Click(sender As Object, e As EventArgs) Handles MODB008.Click
         WriteTemp()
         Dim ed As Editor = Application.DocumentManager.MdiActiveDocument.Editor
-        Dim acDoc As Document = Application.DocumentManager.MdiActiveDocument
         ' The dialog is hidden before selection so the user can pick objects in the drawing.
         Me.Hide()
         Dim lObjectId As Long
@@ -216,7 +215,6 @@ Partial Public Class MODH001
     Private Sub FasenEntfernen_Click(sender As Object, e As EventArgs) Handles MODB009.Click
         WriteTemp()
         Dim ed As Editor = Application.DocumentManager.MdiActiveDocument.Editor
-        Dim acDoc As Document = Application.DocumentManager.MdiActiveDocument
         Me.Hide()
         Dim lObjectId As Long
         Dim sel As New Bentley.ProStructures.Drawing.PsSelection
@@ -334,7 +332,6 @@ Partial Public Class MODH001
     Private Sub FasenErsetzen_Click(sender As Object, e As EventArgs) Handles MODB010.Click
         WriteTemp()
         Dim ed As Editor = Application.DocumentManager.MdiActiveDocument.Editor
-        Dim acDoc As Document = Application.DocumentManager.MdiActiveDocument
         Me.Hide()
         Dim lObjectId As Long
         Dim sel As New Bentley.ProStructures.Drawing.PsSelection
